@@ -4,15 +4,6 @@ Partial Public Class Form1
     Inherits Form
 
     ''' <summary>
-    ''' Win32 RegisterHotKey binds a key combination to this window system-wide. Each press then
-    ''' arrives as a WM_HOTKEY message whose wParam is the id given here. It returns zero when the
-    ''' combination cannot be registered.
-    ''' </summary>
-    <DllImport("User32.dll", EntryPoint:="RegisterHotKey")>
-    Public Shared Function RegisterHotKey(ByVal hwnd As IntPtr, ByVal id As Integer, ByVal fsModifiers As Integer, ByVal vk As Integer) As Integer
-
-    End Function
-    ''' <summary>
     ''' Registers one global hotkey per action from the letter shown in each combo box, with ids
     ''' Play 100, Next 200, Back 300, StepBack 400 and StepForward 500. Modifier 1 is MOD_ALT, so
     ''' choosing "P" for Play registers Alt+P. Keys.A to Keys.Z equal the virtual-key codes 65 to

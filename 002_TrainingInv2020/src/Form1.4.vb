@@ -346,7 +346,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub StartupTimer_Tick(sender As System.Object, e As System.EventArgs) Handles StartupTimer.Tick
         StartupTimer.Enabled = False
-        TheRegistrationKey = GetTEDCFRegKey()
+        TheRegistrationKey = GetBRASARORegKey()
         TheRegKeyTestCode = GetCourseKeyCode()
         CheckCourseStatus()
         CheckForUpdates()
