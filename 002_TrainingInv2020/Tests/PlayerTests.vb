@@ -1,0 +1,58 @@
+Imports AxWMPLib
+
+Public Class PlayerTests
+    Implements IDisposable
+
+    Private ReadOnly appPath As String = PlayerHost.NewFolder()
+    Private ReadOnly dataPath As String
+
+    Public Sub New()
+        PlayerHost.Install(appPath)
+        dataPath = Path.Combine(PlayerHost.CommonAppPath, "Support", "Data")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        PlayerHost.Uninstall(appPath)
+    End Sub
+
+    ''' <summary>Makes the trial lessons' archives and writes their sizes to the size list.</summary>
+    Private Sub MakeTrialLessons(ParamArray seconds() As Double)
+        Dim sizes As New List(Of String)
+        For i As Integer = 0 To seconds.Length - 1
+            sizes.Add(Lessons.MakeArchive(dataPath, "Inv2020T0" & (i + 1), seconds(i)).ToString())
+        Next
+        File.WriteAllLines(Path.Combine(dataPath, "Inv2020TS01.ENCRYPTED"), sizes)
+    End Sub
+
+    <Fact>
+    Public Sub TrialStartPlaysTheFirstLesson()
+        MakeTrialLessons(12.5, 20, 30)
+        Using host As New PlayerHost()
+            host.Start()
+            Dim player As AxWindowsMediaPlayer = host.Field(Of AxWindowsMediaPlayer)("Player1")
+            Assert.Equal(appPath & "\Support\Control\Z6v7483bd98.wmv", player.URL)
+            Assert.True(File.Exists(Path.Combine(appPath, "Support", "Control", "Z6v7483bd98.wmv")))
+            Assert.Equal(12.5, player.currentMedia.duration)
+            Assert.True(host.Pump(Function() player.Ctlcontrols.currentPosition > 0, 3000))
+            Assert.Equal("The User", host.Field(Of Label)("LessonNameText1").Text)
+            Assert.Equal("Interface", host.Field(Of Label)("LessonNameText2").Text)
+            Assert.True(host.Field(Of Panel)("PurchaseButtonPanel").Visible)
+            Assert.True(host.Field(Of Panel)("RegisterButtonPanel").Visible)
+            Assert.Empty(host.Messages)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ArchiveOfTheWrongSizeOrMissingPlaysNotFoundAndStartsTheDownloadManager()
+        MakeTrialLessons(12.5, 20, 30)
+        File.AppendAllText(Path.Combine(dataPath, "Inv2020T01.ENCRYPTED"), "x")
+        File.Delete(Path.Combine(dataPath, "Inv2020T03.ENCRYPTED"))
+        Using host As New PlayerHost()
+            host.Start()
+            Assert.Equal(appPath & "\Support\Control\NotFound.wmv", host.Field(Of AxWindowsMediaPlayer)("Player1").URL)
+            Assert.False(File.Exists(Path.Combine(appPath, "Support", "Control", "Z6v7483bd98.wmv")))
+            Assert.Contains(host.StartedProcesses().Values, Function(commandLine) commandLine.Contains("ObtaLia.exe"))
+        End Using
+    End Sub
+
+End Class
