@@ -61,6 +61,7 @@ Public NotInheritable Class PlayerHost
     ''' emptied and gets the shipped Support\Data files.
     ''' </summary>
     Public Shared Sub Install(ByVal appPath As String)
+        TakeMachineLock()
         Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(RegistryKeyName)
             key.SetValue("InstallLocation", InstallFolder)
             key.SetValue("AppPath", appPath)
@@ -73,8 +74,47 @@ Public NotInheritable Class PlayerHost
 
     ''' <summary>Removes the registry key and the given AppPath folder.</summary>
     Public Shared Sub Uninstall(ByVal appPath As String)
-        Registry.CurrentUser.DeleteSubKeyTree(RegistryKeyName, False)
+        ClearRegistry()
         If Directory.Exists(appPath) Then Directory.Delete(appPath, True)
+        ReleaseMachineLock()
+    End Sub
+
+    ''' <summary>
+    ''' Removes the player's registry values. (Mono's registry loses values written to a key that
+    ''' the same process deleted and created again, so the key itself stays.)
+    ''' </summary>
+    Public Shared Sub ClearRegistry()
+        Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(RegistryKeyName, True)
+            If key Is Nothing Then Return
+            For Each name As String In key.GetValueNames()
+                key.DeleteValue(name)
+            Next
+        End Using
+    End Sub
+
+    Public Shared Sub ReleaseMachineLock()
+        If machineLock IsNot Nothing Then machineLock.Dispose()
+        machineLock = Nothing
+    End Sub
+
+    Private Shared machineLock As FileStream
+
+    ''' <summary>
+    ''' CommonAppPath is one folder for every test run on this machine (so is the program's own): Install waits until no other
+    ''' run holds it (a lock file older than two minutes is left from a run that died).
+    ''' </summary>
+    Public Shared Sub TakeMachineLock()
+        If machineLock IsNot Nothing Then Return
+        Dim lockPath As String = Path.Combine(Path.GetTempPath(), "player-tests.lock")
+        Do
+            Try
+                machineLock = New FileStream(lockPath, FileMode.CreateNew, FileAccess.Write, FileShare.None, 1, FileOptions.DeleteOnClose)
+                Return
+            Catch ex As IOException
+                If File.Exists(lockPath) AndAlso File.GetLastWriteTime(lockPath) < DateTime.Now.AddMinutes(-2) Then File.Delete(lockPath)
+                Threading.Thread.Sleep(100)
+            End Try
+        Loop
     End Sub
 
     ''' <summary>A new empty folder under the temp folder.</summary>

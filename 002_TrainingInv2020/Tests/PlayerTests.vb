@@ -55,4 +55,21 @@ Public Class PlayerTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub CloseKeepsTheLessonAndWindowSizeForTheNextStart()
+        MakeTrialLessons(12.5, 20, 30)
+        Using host As New PlayerHost()
+            host.Start()
+            host.Call("NextButtonWasClicked")
+            host.Form.Size = New Drawing.Size(900, 650)
+        End Using
+        Assert.Equal({"1"}, File.ReadAllLines(Path.Combine(appPath, "Support", "Control", "MasterIndex.txt")))
+        Using host As New PlayerHost()
+            host.Start()
+            Assert.Equal(New Drawing.Size(900, 650), host.Form.Size)
+            Assert.Equal("Sketching Basics", host.Field(Of Label)("LessonNameText1").Text)
+            Assert.Equal(20, host.Field(Of AxWindowsMediaPlayer)("Player1").currentMedia.duration)
+        End Using
+    End Sub
+
 End Class

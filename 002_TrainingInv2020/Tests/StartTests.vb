@@ -1,0 +1,61 @@
+Imports Microsoft.Win32
+
+Public Class StartTests
+
+    Private Shared ReadOnly UserFolder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "BRASARO Publishing", "TrainingInv2020", "1.0.0.0")
+    Private Shared ReadOnly AllUsersFolder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "BRASARO Publishing", "TrainingInv2020", "1.0.0.0")
+    Private Shared ReadOnly SettingsFolder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "BRASARO Publishing")
+
+    <Fact>
+    Public Sub SetupThenStartOpensTheTrialOnceAndCloseKeepsItsState()
+        PlayerHost.TakeMachineLock()
+        PlayerHost.ClearRegistry()
+        If Directory.Exists(UserFolder) Then Directory.Delete(UserFolder, True)
+        If Directory.Exists(Path.Combine(AllUsersFolder, "Support", "Data")) Then Directory.Delete(Path.Combine(AllUsersFolder, "Support", "Data"), True)
+        If Directory.Exists(SettingsFolder) Then Directory.Delete(SettingsFolder, True)
+        ProgramRun.Run("Setup.exe")
+        Dim first As Process = ProgramRun.Start("TrainingInv2020.exe")
+        Dim second As Process = Nothing
+        Try
+            Dim window As String = ProgramRun.WaitForWindow("Trial Version")
+            Assert.NotEqual("", window)
+            Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(PlayerHost.RegistryKeyName)
+                Assert.Equal(PlayerHost.InstallFolder, key.GetValue("InstallLocation"))
+                Assert.Equal(UserFolder, key.GetValue("AppPath"))
+                Assert.Equal(AllUsersFolder, key.GetValue("CommonAppPath"))
+            End Using
+            Dim installCode() As String = File.ReadAllLines(Path.Combine(AllUsersFolder, "Support", "Data", "1146261.txt"))
+            Assert.Matches("^[0-9]+L[A-Z]{3}$", Assert.Single(installCode))
+
+            second = ProgramRun.Start("TrainingInv2020.exe")
+            Assert.NotEqual("", ProgramRun.WaitForWindow("The course is already open."))
+            ProgramRun.KillTree(second)
+
+            ProgramRun.Xdotool("windowclose " & window)
+            Assert.True(first.WaitForExit(20000))
+            Assert.Equal({"0"}, File.ReadAllLines(Path.Combine(UserFolder, "Support", "Control", "MasterIndex.txt")))
+            Dim settings As String = Directory.GetFiles(SettingsFolder, "user.config", SearchOption.AllDirectories).Single()
+            Assert.Contains("<setting name=""Form_Size""", File.ReadAllText(settings))
+        Finally
+            ProgramRun.KillTree(first)
+            If second IsNot Nothing Then ProgramRun.KillTree(second)
+            PlayerHost.ClearRegistry()
+            If Directory.Exists(UserFolder) Then Directory.Delete(UserFolder, True)
+            If Directory.Exists(SettingsFolder) Then Directory.Delete(SettingsFolder, True)
+            PlayerHost.ReleaseMachineLock()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StartWithoutInstallLocationSaysSoAndCloses()
+        PlayerHost.ClearRegistry()
+        Using host As New PlayerHost()
+            host.Start()
+            Assert.Equal({"BRASARO Publishing: Installation Location Not Found"}, host.Messages)
+            Assert.True(host.Pump(Function() host.Form.IsDisposed OrElse Not host.Form.Visible, 3000))
+            Assert.Equal("", host.Field(Of String)("AppPath"))
+        End Using
+        PlayerHost.ClearRegistry()
+    End Sub
+
+End Class
