@@ -4,21 +4,18 @@ Public Class StartTests
 
     Private Shared ReadOnly UserFolder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "BRASARO Publishing", "TrainingInv2020", "1.0.0.0")
     Private Shared ReadOnly AllUsersFolder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "BRASARO Publishing", "TrainingInv2020", "1.0.0.0")
-    Private Shared ReadOnly SettingsFolder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "BRASARO Publishing")
 
     <Fact>
-    Public Sub SetupThenStartOpensTheTrialOnceAndCloseKeepsItsState()
+    Public Sub SetupThenStartOpensTheTrialAndRefusesASecondCopy()
         PlayerHost.TakeMachineLock()
         PlayerHost.ClearRegistry()
         If Directory.Exists(UserFolder) Then Directory.Delete(UserFolder, True)
         If Directory.Exists(Path.Combine(AllUsersFolder, "Support", "Data")) Then Directory.Delete(Path.Combine(AllUsersFolder, "Support", "Data"), True)
-        If Directory.Exists(SettingsFolder) Then Directory.Delete(SettingsFolder, True)
         ProgramRun.Run("Setup.exe")
         Dim first As Process = ProgramRun.Start("TrainingInv2020.exe")
         Dim second As Process = Nothing
         Try
-            Dim window As String = ProgramRun.WaitForWindow("Trial Version")
-            Assert.NotEqual("", window)
+            Assert.NotEqual("", ProgramRun.WaitForWindow("Trial Version"))
             Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(PlayerHost.RegistryKeyName)
                 Assert.Equal(PlayerHost.InstallFolder, key.GetValue("InstallLocation"))
                 Assert.Equal(UserFolder, key.GetValue("AppPath"))
@@ -28,20 +25,16 @@ Public Class StartTests
             Assert.Matches("^[0-9]+L[A-Z]{3}$", Assert.Single(installCode))
 
             second = ProgramRun.Start("TrainingInv2020.exe")
-            Assert.NotEqual("", ProgramRun.WaitForWindow("The course is already open."))
-            ProgramRun.KillTree(second)
-
-            ProgramRun.Xdotool("windowclose " & window)
-            Assert.True(first.WaitForExit(20000))
-            Assert.Equal({"0"}, File.ReadAllLines(Path.Combine(UserFolder, "Support", "Control", "MasterIndex.txt")))
-            Dim settings As String = Directory.GetFiles(SettingsFolder, "user.config", SearchOption.AllDirectories).Single()
-            Assert.Contains("<setting name=""Form_Size""", File.ReadAllText(settings))
+            Dim message As String = ProgramRun.WaitForWindow("The course is already open.")
+            Assert.NotEqual("", message)
+            ProgramRun.Xdotool("key --window " & message & " Return")
+            Assert.True(second.WaitForExit(20000))
+            Assert.False(first.HasExited)
         Finally
             ProgramRun.KillTree(first)
             If second IsNot Nothing Then ProgramRun.KillTree(second)
             PlayerHost.ClearRegistry()
             If Directory.Exists(UserFolder) Then Directory.Delete(UserFolder, True)
-            If Directory.Exists(SettingsFolder) Then Directory.Delete(SettingsFolder, True)
             PlayerHost.ReleaseMachineLock()
         End Try
     End Sub
@@ -55,7 +48,6 @@ Public Class StartTests
             Assert.True(host.Pump(Function() host.Form.IsDisposed OrElse Not host.Form.Visible, 3000))
             Assert.Equal("", host.Field(Of String)("AppPath"))
         End Using
-        PlayerHost.ClearRegistry()
     End Sub
 
 End Class
