@@ -72,7 +72,7 @@ Public NotInheritable Class PlayerHost
         My.Computer.FileSystem.CopyDirectory(Path.Combine(InstallFolder, "Support", "Data"), data, True)
     End Sub
 
-    ''' <summary>Removes the registry key and the given AppPath folder.</summary>
+    ''' <summary>Removes the player's registry values and the given AppPath folder.</summary>
     Public Shared Sub Uninstall(ByVal appPath As String)
         ClearRegistry()
         If Directory.Exists(appPath) Then Directory.Delete(appPath, True)
