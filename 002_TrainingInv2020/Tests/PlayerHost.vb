@@ -8,7 +8,7 @@ Imports Microsoft.Win32
 Public NotInheritable Class PlayerHost
     Implements IDisposable
 
-    Public Const RegistryKeyName As String = "SOFTWARE\BRASARO Publishing\Inventor\Course Player\2020"
+    Public Const RegistryKeyName As String = "SOFTWARE\\BRASARO Publishing\\Inventor\\Course Player\\2020"
 
     ''' <summary>Folder of TrainingInv2020.exe and the shipped Support files (the test's bin folder).</summary>
     Public Shared ReadOnly InstallFolder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/"
@@ -79,10 +79,7 @@ Public NotInheritable Class PlayerHost
         ReleaseMachineLock()
     End Sub
 
-    ''' <summary>
-    ''' Removes the player's registry values. (Mono's registry loses values written to a key that
-    ''' the same process deleted and created again, so the key itself stays.)
-    ''' </summary>
+    ''' <summary>Removes the player's registry values (the key itself stays).</summary>
     Public Shared Sub ClearRegistry()
         Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(RegistryKeyName, True)
             If key Is Nothing Then Return
