@@ -994,8 +994,8 @@ Public Class Form1
 
     ''' <summary>
     ''' Builds the shared data root the same way from the all-users application data path, then
-    ''' picks the drive. The first of D to Z on which the probe file exists wins; otherwise C is
-    ''' used. Form1_Load adds "\Support\Data\" to the result.
+    ''' picks the drive. The first of D to Z on which the probe file exists wins; otherwise the
+    ''' drive of the all-users folder is used. Form1_Load adds "\Support\Data\" to the result.
     ''' </summary>
     Private Function GetDataPath() As String
 
@@ -1109,9 +1109,9 @@ Public Class Form1
         ElseIf System.IO.File.Exists("Z" & FixedString & "\Support\Data\" & CourseAbbreviation & CADSoftwareRelease & "1000.ENCRYPTED") Then
             CorrectedPath = "Z" & FixedString
         Else
-            ' C is taken without a check, so the result always has a drive letter, even when no
-            ' drive holds the probe file.
-            CorrectedPath = "C" & FixedString
+            ' The path's own first character is put back without a check, so the result stays on
+            ' the drive (or root) of the all-users folder when no drive holds the probe file.
+            CorrectedPath = UserSpecific.Substring(0, 1) & FixedString
         End If
 
 
