@@ -114,7 +114,7 @@ Public Class Course
                 AddHandler Watcher.Tick,
                     Sub()
                         For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                            If f IsNot Main Then
+                            If Not TypeOf f Is ObtaLia.Form1 Then
                                 Dim Text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
                                 Messages.Add(If(Text Is Nothing, f.Text, CStr(Text.GetValue(f))))
                                 f.Close()
@@ -144,7 +144,51 @@ Public Class Course
         Return Seen
     End Function
 
+    ''' <summary>
+    ''' Starts ObtaLia.exe with http_proxy naming the course server replacement. Mono names a
+    ''' process after the file of its runtime, so the runtime runs under a link named ObtaLia (see
+    ''' README): the single-instance check and FormClosing look for processes of that name.
+    ''' </summary>
+    Public Function Start() As Process
+        Dim Runtime As String = Path.Combine(Root, "ObtaLia")
+        If Not File.Exists(Runtime) Then
+            Dim Mono As String = Process.GetCurrentProcess().MainModule.FileName
+            Process.Start("sh", "-c 'ln -f """ & Mono & """ """ & Runtime & """ || cp """ & Mono & """ """ & Runtime & """'").WaitForExit()
+        End If
+        Dim Info As New ProcessStartInfo(Runtime, """" & Path.Combine(Path.GetDirectoryName(New Uri(GetType(Course).Assembly.CodeBase).LocalPath), "ObtaLia.exe") & """")
+        Info.UseShellExecute = False
+        Info.EnvironmentVariables("http_proxy") = Server.ProxyUrl
+        Info.EnvironmentVariables.Remove("no_proxy")
+        Started.Add(Process.Start(Info))
+        Return Started.Last()
+    End Function
+
+    Private ReadOnly Started As New List(Of Process)
+
+    ''' <summary>Runs xdotool on the test's X display and returns what it prints.</summary>
+    Public Shared Function Xdo(ByVal Args As String) As String
+        Dim Info As New ProcessStartInfo("xdotool", Args) With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Using x As Process = Process.Start(Info)
+            Dim Output As String = x.StandardOutput.ReadToEnd()
+            x.WaitForExit()
+            Return Output.Trim()
+        End Using
+    End Function
+
+    ''' <summary>Waits for a window whose title contains Title; True when it appears within Seconds.</summary>
+    Public Shared Function WaitWindow(ByVal Title As String, ByVal Seconds As Integer) As Boolean
+        Dim Until As DateTime = DateTime.Now.AddSeconds(Seconds)
+        Do While DateTime.Now < Until
+            If Xdo("search --name """ & Title & """") <> "" Then Return True
+            Thread.Sleep(250)
+        Loop
+        Return False
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
+        For Each p As Process In Started
+            If Not p.HasExited Then p.Kill()
+        Next
         If Server IsNot Nothing Then Server.Dispose()
         Registry.CurrentUser.DeleteSubKeyTree(KeyPath, False)
         Try
