@@ -293,8 +293,10 @@ startsuper:
             SpeedButton.Left = 308
         ElseIf tempSpeedL <= 1.6 Then
             SpeedButton.Left = 315
-        ElseIf tempSpeedL <= 1.8 Then
+        ElseIf tempSpeedL <= 1.7 Then
             SpeedButton.Left = 323
+        ElseIf tempSpeedL <= 1.8 Then
+            SpeedButton.Left = 330
         ElseIf tempSpeedL <= 1.9 Then
             SpeedButton.Left = 337
         ElseIf tempSpeedL <= 2.0 Then
