@@ -63,15 +63,15 @@ Public Class ControlsTests
             host.Start()
             Dim media As AxWindowsMediaPlayer = Player(host)
             Dim button As PictureBox = host.Field(Of PictureBox)("PlayButton")
-            Assert.Equal("Pause", button.Tag)
+            Assert.Equal("Pause", CStr(button.Tag))
             host.Call("PlayButtonWasClicked")
-            Assert.Equal("Play", button.Tag)
+            Assert.Equal("Play", CStr(button.Tag))
             Assert.Equal(InControl("ButtonClick.wav"), host.Field(Of AxWindowsMediaPlayer)("SoundPlayer").URL)
             Dim paused As Double = media.Ctlcontrols.currentPosition
             Threading.Thread.Sleep(200)
             Assert.Equal(paused, media.Ctlcontrols.currentPosition)
             host.Call("PlayButtonWasClicked")
-            Assert.Equal("Pause", button.Tag)
+            Assert.Equal("Pause", CStr(button.Tag))
             Assert.True(host.Pump(Function() media.Ctlcontrols.currentPosition > paused, 2000))
         End Using
     End Sub
@@ -87,7 +87,7 @@ Public Class ControlsTests
             Assert.Equal(0.0, stopped, 3)
             Threading.Thread.Sleep(200)
             Assert.Equal(stopped, media.Ctlcontrols.currentPosition)
-            Assert.Equal("Play", host.Field(Of PictureBox)("PlayButton").Tag)
+            Assert.Equal("Play", CStr(host.Field(Of PictureBox)("PlayButton").Tag))
         End Using
     End Sub
 
@@ -313,9 +313,9 @@ Public Class ControlsTests
             host.Start()
             Dim settings As ComboBox = host.Field(Of ComboBox)("SettingsComboBox")
             Dim button As PictureBox = host.Field(Of PictureBox)("SpeedButton")
-            Assert.Equal(0.8, host.Call("GetTheSpeed", 256))
+            Assert.Equal(0.8, CDbl(host.Call("GetTheSpeed", 256)))
             Assert.Equal("Speed: 80%", host.Field(Of Label)("SpeedText").Text)
-            Assert.Equal(2.0, host.Call("GetTheSpeed", 345))
+            Assert.Equal(2.0, CDbl(host.Call("GetTheSpeed", 345)))
             Assert.Equal("Speed: 200%", host.Field(Of Label)("SpeedText").Text)
             For Each saved As Double In {0.5, 2.5}
                 settings.Items(1) = saved
@@ -325,7 +325,7 @@ Public Class ControlsTests
             For speed As Integer = 8 To 20
                 settings.Items(1) = speed / 10
                 host.Call("SetSpeedButton")
-                Assert.Equal(speed / 10, host.Call("GetTheSpeed", button.Left))
+                Assert.Equal(speed / 10, CDbl(host.Call("GetTheSpeed", button.Left)))
             Next
         End Using
     End Sub
@@ -336,9 +336,9 @@ Public Class ControlsTests
             host.Start()
             Dim settings As ComboBox = host.Field(Of ComboBox)("SettingsComboBox")
             Dim bar As Integer = host.Field(Of PictureBox)("VolumeBarImage").Left
-            Assert.Equal(0, host.Call("GetTheVolume", bar))
+            Assert.Equal(0, CInt(host.Call("GetTheVolume", bar)))
             Assert.Equal("Vol: 0%", host.Field(Of Label)("VolumeText").Text)
-            Assert.Equal(100, host.Call("GetTheVolume", bar + 7 + 95))
+            Assert.Equal(100, CInt(host.Call("GetTheVolume", bar + 7 + 95)))
             Assert.Equal("Vol: 100%", host.Field(Of Label)("VolumeText").Text)
             settings.Items(0) = 0
             host.Call("SetVolumeButton")
@@ -355,7 +355,7 @@ Public Class ControlsTests
             host.Start()
             ' The start took the first name.
             For i As Integer = 1 To 12
-                Assert.Equal(InControl(Ring(i Mod 10) & ".wmv"), host.Call("UnZipTheFile", "Inv2020T01"))
+                Assert.Equal(InControl(Ring(i Mod 10) & ".wmv"), CStr(host.Call("UnZipTheFile", "Inv2020T01")))
                 Assert.True(File.Exists(Path.Combine(control, Ring(i Mod 10) & ".wmv")))
                 For k As Integer = 1 To 4
                     Assert.False(File.Exists(Path.Combine(control, Ring((i + k) Mod 10) & ".wmv")))
