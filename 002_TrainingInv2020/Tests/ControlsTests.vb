@@ -268,6 +268,8 @@ Public Class ControlsTests
     Public Sub WindowPositionAndSizeAreSavedAndRestored()
         Using host As New PlayerHost()
             host.Start()
+            host.Form.Location = New Point(-30, 40)
+            Assert.Equal({"0", "40"}, Lines("Settings.txt").Skip(2))
             host.Form.Location = New Point(120, 80)
             Assert.Equal({"120", "80"}, Lines("Settings.txt").Skip(2))
             host.Form.Size = New Size(1100, 760)
