@@ -326,7 +326,7 @@ Partial Public Class Form1
         ' navigation happens only if Offline.htm exists, so otherwise the browser keeps its
         ' previous page.
         If WorkOnline = True Then
-            WebBrowser1.Navigate("https://www.coursehost.example/Downloads/Templates/" + CADSoftwareAbbreviation + "MJ" + CADSoftwareRelease + "_Lessons.php")
+            WebBrowser1.Navigate(My.Settings.TemplatesURL + CADSoftwareAbbreviation + "MJ" + CADSoftwareRelease + "_Lessons.php")
         Else
             If (System.IO.File.Exists(AppPath + "\Support\Control\Offline.htm") = True) Then
                 WebBrowser1.Navigate(AppPath + "\Support\Control\Offline.htm")

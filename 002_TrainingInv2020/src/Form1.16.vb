@@ -151,7 +151,7 @@ Partial Public Class Form1
             LoadingComboBox.Items.Add(TheAuthCode)
             SaveComboBox(LoadingComboBox, AppPath + "\Support\Control\RegistrationInfo.txt")
             LoadingComboBox.Items.Clear()
-            WebBrowser1.Navigate("https://www.coursehub.example/Downloads/Templates/course_T1_registration.php?$kcp=" + TheProductKey + "&$fnp=" + FirstNameComboBox.Text + "&$lnp=" + LastNameComboBox.Text + "&$ep=" + EmailAddressComboBox.Text + "&$cop=" + CompanyComboBox.Text + "&$instp=" + InstallationCode + "&$acp=" + AuthorizationCode + "&$rcp=" + "1" + "&$prodp=" + PotentialCourseName + "&$CPNamep=" + ComputerName + "&$datep=" + TheDate)
+            WebBrowser1.Navigate(My.Settings.RegistrationURL + TheProductKey + "&$fnp=" + FirstNameComboBox.Text + "&$lnp=" + LastNameComboBox.Text + "&$ep=" + EmailAddressComboBox.Text + "&$cop=" + CompanyComboBox.Text + "&$instp=" + InstallationCode + "&$acp=" + AuthorizationCode + "&$rcp=" + "1" + "&$prodp=" + PotentialCourseName + "&$CPNamep=" + ComputerName + "&$datep=" + TheDate)
             RegistrationPanel.Visible = False
             AutoRegBackButtonPictureBox.Visible = False
             AutoRegNextButtonPictureBox.Visible = False

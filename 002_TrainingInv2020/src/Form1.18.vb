@@ -15,7 +15,7 @@ Partial Public Class Form1
         ' The online check is done when the loaded page's title equals the stored key exactly.
         ' Keys of 20 characters or fewer never trigger it, so an empty or short key cannot match a
         ' title.
-        If WebBrowser2.DocumentTitle.ToString = TheProductKey And TheProductKey.Length > 20 Then 'Disable Product Key
+        If WebBrowser2.Document.Title.ToString = TheProductKey And TheProductKey.Length > 20 Then 'Disable Product Key
 
             ' The key is overwritten before any file is touched. If a delete below throws, the key
             ' held in memory has already been replaced.

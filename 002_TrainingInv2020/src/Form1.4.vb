@@ -161,7 +161,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub CheckProductKeyLockout()
         Dim ProdKeyURL As String
-        ProdKeyURL = "https://www.coursevendor.example/Downloads/BadProductKeys/" & TheProductKey & ".htm"
+        ProdKeyURL = My.Settings.DownloadsURL & "BadProductKeys/" & TheProductKey & ".htm"
 
         Try
             WebBrowser2.Navigate(ProdKeyURL)
@@ -437,7 +437,7 @@ Partial Public Class Form1
         Dim SaveTo As String
         ' The path depends on CADSoftwareAbbreviation and CADSoftwareRelease, so both must be set
         ' before this call.
-        DownloadURL = "https://www.coursevendor.example/Downloads/" & CADSoftwareAbbreviation & CADSoftwareRelease & "/Data/" & TheFileName
+        DownloadURL = My.Settings.DownloadsURL & CADSoftwareAbbreviation & CADSoftwareRelease & "/Data/" & TheFileName
         SaveTo = CommonAppPath & "\Support\Data\" & TheFileName
         ' An older backup is deleted first because RenameFile throws when the target name already
         ' exists. RenameFile takes only a new name, so the backup stays in the same folder.

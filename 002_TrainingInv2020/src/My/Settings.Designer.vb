@@ -65,6 +65,33 @@ Namespace My
                 Me("Form_Size") = value
             End Set
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.coursevendor.example/Downloads/")>  _
+        Public ReadOnly Property DownloadsURL() As String
+            Get
+                Return CType(Me("DownloadsURL"),String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.coursehost.example/Downloads/Templates/")>  _
+        Public ReadOnly Property TemplatesURL() As String
+            Get
+                Return CType(Me("TemplatesURL"),String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.coursehub.example/Downloads/Templates/course_T1_registration.php?$kcp=")>  _
+        Public ReadOnly Property RegistrationURL() As String
+            Get
+                Return CType(Me("RegistrationURL"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
