@@ -23,6 +23,9 @@ Module Setup
             Dim targetFile As String = Path.Combine(target, Path.GetFileName(file))
             If Not IO.File.Exists(targetFile) Then IO.File.Copy(file, targetFile)
         Next
+        For Each folder As String In Directory.GetDirectories(source)
+            CopyMissing(folder, Path.Combine(target, Path.GetFileName(folder)))
+        Next
     End Sub
 
 End Module
