@@ -54,8 +54,9 @@ namespace Mono.WebKit
 		public bool Back () { throw new NotImplementedException (); }
 		public bool Forward () { throw new NotImplementedException (); }
 		public void Home () { throw new NotImplementedException (); }
-		public void Reload () { throw new NotImplementedException (); }
-		public void Reload (ReloadOption option) { throw new NotImplementedException (); }
+		// Mono's control calls Reload to repaint whenever it is shown; the page drawn is nothing, so it stays as loaded.
+		public void Reload () { }
+		public void Reload (ReloadOption option) { }
 		public void Go (int index) { throw new NotImplementedException (); }
 		public void Go (int index, bool relative) { throw new NotImplementedException (); }
 		public void Go (string url, LoadFlags flags) { Go (url); }
