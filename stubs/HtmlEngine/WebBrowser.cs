@@ -1,11 +1,11 @@
 // Stand-in HTML engine for Mono's WebBrowser control (Mono.WebBrowser.IWebBrowser), loaded when
 // MONO_BROWSER_ENGINE=webkit. It draws nothing: Navigation.Go reads the local file or fetches the http URL,
 // keeps it as the Document (whose Title is the page's <title>) and raises LoadStarted, LoadCommited and
-// LoadFinished in that order, from the message loop as a real engine does. Members nothing calls throw.
+// LoadFinished in that order, from the control's message loop as a real engine does. Members nothing calls throw.
 using System;
 using System.IO;
 using System.Net;
-using System.Threading;
+using System.Windows.Forms;
 using Mono.WebBrowser;
 using Mono.WebBrowser.DOM;
 
@@ -13,10 +13,16 @@ namespace Mono.WebKit
 {
 	public class WebBrowser : IWebBrowser, INavigation
 	{
+		Control owner;
 		Document document;
 		int loadCount;
 
-		public bool Load (IntPtr handle, int width, int height) { return true; }
+		public bool Load (IntPtr handle, int width, int height)
+		{
+			owner = Control.FromHandle (handle);
+			return true;
+		}
+
 		public void Shutdown () { }
 		public void FocusIn (FocusOption focus) { }
 		public void FocusOut () { }
@@ -70,11 +76,7 @@ namespace Mono.WebKit
 		{
 			// A newer navigation cancels one still waiting, as in a browser.
 			int load = ++loadCount;
-			SynchronizationContext context = SynchronizationContext.Current;
-			if (context == null)
-				LoadPage (url);
-			else
-				context.Post (state => { if (load == loadCount) LoadPage (url); }, null);
+			owner.BeginInvoke ((MethodInvoker) delegate { if (load == loadCount) LoadPage (url); });
 		}
 
 		void LoadPage (string url)
