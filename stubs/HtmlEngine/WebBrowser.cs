@@ -1,7 +1,7 @@
 // Stand-in HTML engine for Mono's WebBrowser control (Mono.WebBrowser.IWebBrowser), loaded when
 // MONO_BROWSER_ENGINE=webkit. It draws nothing: Navigation.Go reads the local file or fetches the http URL,
 // keeps it as the Document (whose Title is the page's <title>) and raises LoadStarted, LoadCommited and
-// LoadFinished in that order, from the control's message loop as a real engine does. Members nothing calls throw.
+// LoadFinished in that order, from the message loop as a real engine does. Members nothing calls throw.
 using System;
 using System.IO;
 using System.Net;
@@ -13,16 +13,10 @@ namespace Mono.WebKit
 {
 	public class WebBrowser : IWebBrowser, INavigation
 	{
-		Control owner;
 		Document document;
 		int loadCount;
 
-		public bool Load (IntPtr handle, int width, int height)
-		{
-			owner = Control.FromHandle (handle);
-			return true;
-		}
-
+		public bool Load (IntPtr handle, int width, int height) { return true; }
 		public void Shutdown () { }
 		public void FocusIn (FocusOption focus) { }
 		public void FocusOut () { }
@@ -75,8 +69,16 @@ namespace Mono.WebKit
 		public void Go (string url)
 		{
 			// A newer navigation cancels one still waiting, as in a browser.
+			// The page loads from a timer of the calling thread, so the message loop keeps running between loads.
 			int load = ++loadCount;
-			owner.BeginInvoke ((MethodInvoker) delegate { if (load == loadCount) LoadPage (url); });
+			Timer timer = new Timer ();
+			timer.Interval = 1;
+			timer.Tick += delegate {
+				timer.Dispose ();
+				if (load == loadCount)
+					LoadPage (url);
+			};
+			timer.Start ();
 		}
 
 		void LoadPage (string url)
