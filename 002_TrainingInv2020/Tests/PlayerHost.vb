@@ -8,7 +8,7 @@ Imports Microsoft.Win32
 Public NotInheritable Class PlayerHost
     Implements IDisposable
 
-    Public Const RegistryKeyName As String = "SOFTWARE\BRASARO Publishing\Inventor\Course Player\2020"
+    Public Const RegistryKeyName As String = "SOFTWARE\\BRASARO Publishing\\Inventor\\Course Player\\2020"
 
     ''' <summary>Folder of TrainingInv2020.exe and the shipped Support files (the test's bin folder).</summary>
     Public Shared ReadOnly InstallFolder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/"
