@@ -72,8 +72,11 @@ Public Class RegistrationTests
         Return Enumerable.Range(1, 4).Select(Function(n) host.Field(Of ComboBox)("ProdKeyComboBox" & n & suffix).Text).ToArray()
     End Function
 
+    ''' <summary>Whether the player has started ObtaLia.exe (the command line is read again: a child caught
+    ''' between fork and exec still shows the parent's).</summary>
     Private Shared Function ObtaLiaStarted(ByVal host As PlayerHost) As Boolean
-        Return host.Pump(Function() host.StartedProcesses().Values.Any(Function(commandLine) commandLine.Contains("ObtaLia.exe")), 5000)
+        Return host.Pump(Function() host.StartedProcesses().Keys.Any(
+            Function(id) File.Exists("/proc/" & id & "/cmdline") AndAlso File.ReadAllText("/proc/" & id & "/cmdline").Contains("ObtaLia.exe")), 5000)
     End Function
 
     <Fact>
