@@ -15,6 +15,8 @@ Public Class RegistrationTests
 
     Private ReadOnly appPath As String = PlayerHost.NewFolder()
     Private ReadOnly commonPath As String = PlayerHost.NewFolder()
+    ''' <summary>The folder the course-server replacement serves.</summary>
+    Private ReadOnly servedPath As String = PlayerHost.NewFolder()
 
     Public Sub New()
         Environment.SetEnvironmentVariable("MONO_BROWSER_ENGINE", "webkit")
@@ -25,6 +27,7 @@ Public Class RegistrationTests
         Environment.SetEnvironmentVariable("MONO_BROWSER_ENGINE", Nothing)
         PlayerHost.Uninstall(appPath)
         Directory.Delete(commonPath, True)
+        Directory.Delete(servedPath, True)
     End Sub
 
     Private Shared ReadOnly Property Settings As Global.System.Configuration.ApplicationSettingsBase
@@ -82,7 +85,7 @@ Public Class RegistrationTests
     <Fact>
     Public Sub AutomaticRegistrationMarksEmptyFieldsAndSendsNothingForAKeyThatFailsTheCheck()
         PlayerHost.Install(appPath)
-        Using server As New CourseServerRunner(PlayerHost.NewFolder()), host As New PlayerHost()
+        Using server As New CourseServerRunner(servedPath), host As New PlayerHost()
             SetUrl("DownloadsURL", server.ProxyUrl & "Downloads/")
             SetUrl("RegistrationURL", server.ProxyUrl & "Downloads/Templates/course_T1_registration.php?$kcp=")
             host.Start()
@@ -112,7 +115,8 @@ Public Class RegistrationTests
             Assert.Equal(Color.Red, keyLabel.ForeColor)
             Assert.False(File.Exists(ControlFile("RegistrationInfo.txt")))
 
-            ' The registration server is a licence server: its page refuses, and the player stays in trial mode.
+            ' The page Next requests once a key passes the check (no key here does, so the test loads it):
+            ' the registration server is a licence server, it refuses, and the player stays in trial mode.
             Dim browser As WebBrowser = host.Field(Of WebBrowser)("WebBrowser1")
             browser.Navigate(CStr(Settings("RegistrationURL")) & BadKey)
             Assert.True(host.Pump(Function() browser.Document IsNot Nothing AndAlso browser.Document.Title = "RegistrationExceed"))
@@ -138,6 +142,7 @@ Public Class RegistrationTests
             Assert.Equal({"111111", "111111", "111111", "111111"}, KeyBoxes(host, "E"))
             host.Field(Of ComboBox)("AuthCodeComboBox").Text = "123456789012"
 
+            ' The key is checked before the authorisation code: a key that fails shows the key's label.
             Click(host, "EmailRegNextButtonPictureBox_Click")
             Dim keyLabel As Label = host.Field(Of Label)("ValidEKeyLabel")
             Assert.True(keyLabel.Visible)
@@ -154,7 +159,7 @@ Public Class RegistrationTests
 
     <Fact>
     Public Sub ProductKeyOnTheServersListIsDisabledAndThePlayerCloses()
-        Using server As New CourseServerRunner(PlayerHost.NewFolder()), host As New PlayerHost()
+        Using server As New CourseServerRunner(servedPath), host As New PlayerHost()
             UseFolders(host)
             Dim files() As String = {ControlFile("RegistrationInfo.txt"), ControlFile("RegistrationInfoE.txt"), DataFile("1146261.txt"),
                                      DataFile("7342981.ENCRYPTED"), DataFile("1214442.txt")}
@@ -181,7 +186,7 @@ Public Class RegistrationTests
 
     <Fact>
     Public Sub CheckForUpdatesFetchesTheListsOfTheUnlockedCourses()
-        Using server As New CourseServerRunner(PlayerHost.NewFolder()), host As New PlayerHost()
+        Using server As New CourseServerRunner(servedPath), host As New PlayerHost()
             UseFolders(host)
             File.WriteAllText(DataFile("Inv2020TS01.ENCRYPTED"), "old sizes")
             File.WriteAllText(DataFile("Inv20202E01.ENCRYPTED"), "old ends")
@@ -391,7 +396,7 @@ Public Class RegistrationTests
 
     <Fact>
     Public Sub RegistrationCompletePageCarriesOutTheRegistrationSteps()
-        Using server As New CourseServerRunner(PlayerHost.NewFolder()), host As New PlayerHost()
+        Using server As New CourseServerRunner(servedPath), host As New PlayerHost()
             UseFolders(host)
             For Each name As String In {"1S01", "1M01", "1E01"}
                 server.AddFile("Downloads/Inv2020/Data/Inv2020" & name & ".ENCRYPTED", Bytes(name & "-1", name & "-2"))
