@@ -72,17 +72,14 @@ Public NotInheritable Class PlayerHost
         My.Computer.FileSystem.CopyDirectory(Path.Combine(InstallFolder, "Support", "Data"), data, True)
     End Sub
 
-    ''' <summary>Removes the registry key and the given AppPath folder.</summary>
+    ''' <summary>Removes the player's registry values and the given AppPath folder.</summary>
     Public Shared Sub Uninstall(ByVal appPath As String)
         ClearRegistry()
         If Directory.Exists(appPath) Then Directory.Delete(appPath, True)
         ReleaseMachineLock()
     End Sub
 
-    ''' <summary>
-    ''' Removes the player's registry values. (Mono's registry loses values written to a key that
-    ''' the same process deleted and created again, so the key itself stays.)
-    ''' </summary>
+    ''' <summary>Removes the player's registry values (the key itself stays).</summary>
     Public Shared Sub ClearRegistry()
         Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(RegistryKeyName, True)
             If key Is Nothing Then Return
