@@ -158,6 +158,29 @@ Public Class RegistrationTests
     End Sub
 
     <Fact>
+    Public Sub RegistrationWizardRefillsTheSavedRegistrationInfo()
+        PlayerHost.Install(appPath)
+        Using host As New PlayerHost()
+            host.Start()
+            ' The files as the two Next buttons save them: the key parts, the name fields (automatic only)
+            ' and the encoded authorisation code.
+            File.WriteAllBytes(ControlFile("RegistrationInfo.txt"), Bytes("AAAAAA", "BBBBBB", "CCCCCC", "DDDDDD", "Ann", "Lee", "ann@example.com", "Optional", "434"))
+            File.WriteAllBytes(ControlFile("RegistrationInfoE.txt"), Bytes("EEEEEE", "FFFFFF", "GGGGGG", "HHHHHH", "851"))
+            Click(host, "RegisterButtonPictureBox_Click")
+            Click(host, "RegNextButtonPictureBox_Click")
+            Assert.Equal({"AAAAAA", "BBBBBB", "CCCCCC", "DDDDDD"}, KeyBoxes(host, ""))
+            Assert.Equal("ann@example.com", host.Field(Of ComboBox)("EmailAddressComboBox").Text)
+            Assert.Equal("1", host.Field(Of String)("AuthorizationCode"))
+
+            Click(host, "AutoRegBackButtonPictureBox_Click")
+            host.Field(Of RadioButton)("RadioButton2").Checked = True
+            Click(host, "RegNextButtonPictureBox_Click")
+            Assert.Equal({"EEEEEE", "FFFFFF", "GGGGGG", "HHHHHH"}, KeyBoxes(host, "E"))
+            Assert.Equal("2", host.Field(Of String)("AuthorizationCode"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ProductKeyOnTheServersListIsDisabledAndThePlayerCloses()
         Using server As New CourseServerRunner(servedPath), host As New PlayerHost()
             UseFolders(host)

@@ -48,7 +48,7 @@ Partial Public Class Form1
             If File.Exists(AppPath + "\Support\Control\RegistrationInfo.txt") Then
                 LoadingComboBox.Items.Clear()
                 LoadComboBox(LoadingComboBox, AppPath + "\Support\Control\RegistrationInfo.txt")
-                If LoadingComboBox.Items.Count = 10 Then
+                If LoadingComboBox.Items.Count = 9 Then
                     ProdKeyComboBox1.Text = LoadingComboBox.Items.Item(0)
                     ProdKeyComboBox2.Text = LoadingComboBox.Items.Item(1)
                     ProdKeyComboBox3.Text = LoadingComboBox.Items.Item(2)
@@ -72,7 +72,7 @@ Partial Public Class Form1
         If File.Exists(AppPath + "\Support\Control\RegistrationInfoE.txt") Then
             LoadingComboBox.Items.Clear()
             LoadComboBox(LoadingComboBox, AppPath + "\Support\Control\RegistrationInfoE.txt")
-            If LoadingComboBox.Items.Count = 6 Then
+            If LoadingComboBox.Items.Count = 5 Then
                 ProdKeyComboBox1E.Text = LoadingComboBox.Items.Item(0)
                 ProdKeyComboBox2E.Text = LoadingComboBox.Items.Item(1)
                 ProdKeyComboBox3E.Text = LoadingComboBox.Items.Item(2)
