@@ -79,15 +79,6 @@ Public Class UninstallTests
         End Using
     End Sub
 
-    Private Shared Function Xdo(args As String) As String
-        Dim psi As New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False, .RedirectStandardOutput = True}
-        Using p = Process.Start(psi)
-            Dim output = p.StandardOutput.ReadToEnd()
-            p.WaitForExit()
-            Return output.Trim()
-        End Using
-    End Function
-
     Private Shared Function Remaining(folder As String, names As IEnumerable(Of String)) As String()
         Return names.Where(Function(f) File.Exists(Path.Combine(folder, f))).ToArray()
     End Function

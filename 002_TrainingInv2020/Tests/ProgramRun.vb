@@ -10,12 +10,7 @@ Public Module ProgramRun
     ''' after the program (see README): the single-instance check looks for processes of that name.
     ''' </summary>
     Public Function Start(ByVal exe As String) As Process
-        Dim runtime As String = Path.Combine(RuntimeFolder, Path.GetFileNameWithoutExtension(exe))
-        If Not File.Exists(runtime) Then
-            Directory.CreateDirectory(RuntimeFolder)
-            Dim mono As String = Process.GetCurrentProcess().MainModule.FileName
-            Process.Start("sh", "-c 'ln -f """ & mono & """ """ & runtime & """ || cp """ & mono & """ """ & runtime & """'").WaitForExit()
-        End If
+        Dim runtime As String = RuntimeNamed(Path.GetFileNameWithoutExtension(exe), RuntimeFolder)
         Dim info As New ProcessStartInfo(runtime, """" & PlayerHost.InstallFolder & exe & """") With {.UseShellExecute = False}
         info.EnvironmentVariables("http_proxy") = "http://127.0.0.1:9"
         Return Process.Start(info)
@@ -32,20 +27,11 @@ Public Module ProgramRun
     Public Function WaitForWindow(ByVal name As String, Optional ByVal timeoutMs As Integer = 60000) As String
         Dim watch As Stopwatch = Stopwatch.StartNew()
         Do
-            Dim found As String = Xdotool("search --name ""^" & name & "$""").Split({ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries).FirstOrDefault()
+            Dim found As String = Xdo("search --name ""^" & name & "$""").Split({ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries).FirstOrDefault()
             If found <> "" Then Return found
             Threading.Thread.Sleep(200)
         Loop While watch.ElapsedMilliseconds < timeoutMs
         Return ""
-    End Function
-
-    Public Function Xdotool(ByVal arguments As String) As String
-        Dim info As New ProcessStartInfo("xdotool", arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
-        Using tool As Process = Process.Start(info)
-            Dim output As String = tool.StandardOutput.ReadToEnd()
-            tool.WaitForExit()
-            Return output.Trim()
-        End Using
     End Function
 
     ''' <summary>Ends the process and the processes it started (ObtaLia.exe), by id.</summary>

@@ -27,7 +27,7 @@ Public Class StartTests
             second = ProgramRun.Start("TrainingInv2020.exe")
             Dim message As String = ProgramRun.WaitForWindow("The course is already open.")
             Assert.NotEqual("", message)
-            ProgramRun.Xdotool("key --window " & message & " Return")
+            Xdo("key --window " & message & " Return")
             Assert.True(second.WaitForExit(20000))
             Assert.False(first.HasExited)
         Finally

@@ -150,11 +150,7 @@ Public Class Course
     ''' README): the single-instance check and FormClosing look for processes of that name.
     ''' </summary>
     Public Function Start() As Process
-        Dim Runtime As String = Path.Combine(Root, "ObtaLia")
-        If Not File.Exists(Runtime) Then
-            Dim Mono As String = Process.GetCurrentProcess().MainModule.FileName
-            Process.Start("sh", "-c 'ln -f """ & Mono & """ """ & Runtime & """ || cp """ & Mono & """ """ & Runtime & """'").WaitForExit()
-        End If
+        Dim Runtime As String = RuntimeNamed("ObtaLia", Root)
         Dim Info As New ProcessStartInfo(Runtime, """" & Path.Combine(Path.GetDirectoryName(New Uri(GetType(Course).Assembly.CodeBase).LocalPath), "ObtaLia.exe") & """")
         Info.UseShellExecute = False
         Info.EnvironmentVariables("http_proxy") = Server.ProxyUrl
@@ -164,16 +160,6 @@ Public Class Course
     End Function
 
     Private ReadOnly Started As New List(Of Process)
-
-    ''' <summary>Runs xdotool on the test's X display and returns what it prints.</summary>
-    Public Shared Function Xdo(ByVal Args As String) As String
-        Dim Info As New ProcessStartInfo("xdotool", Args) With {.UseShellExecute = False, .RedirectStandardOutput = True}
-        Using x As Process = Process.Start(Info)
-            Dim Output As String = x.StandardOutput.ReadToEnd()
-            x.WaitForExit()
-            Return Output.Trim()
-        End Using
-    End Function
 
     ''' <summary>Waits for a window whose title contains Title; True when it appears within Seconds.</summary>
     Public Shared Function WaitWindow(ByVal Title As String, ByVal Seconds As Integer) As Boolean

@@ -97,7 +97,7 @@ Public Class ErrorPathTests
             File.Delete(Path.Combine(c.Server.Folder, "Downloads", "Inv2020", "Data", "1001021.ENCRYPTED"))
             Dim p As Process = c.Start()
             Assert.True(Course.WaitWindow("Internet Connection Error", 60), "no message")
-            Course.Xdo("key Return")
+            Xdo("key Return")
             Assert.True(p.WaitForExit(20000), "ObtaLia did not close")
             Assert.Equal(300, New FileInfo(Path.Combine(c.Data, "1001011.ENCRYPTED")).Length)
             Assert.False(File.Exists(Path.Combine(c.Data, "1001021.ENCRYPTED")))
@@ -116,7 +116,7 @@ Public Class SingleInstanceTests
             Assert.True(Course.WaitWindow("Please close this window", 60), "first instance did not finish")
             Dim Second As Process = c.Start()
             Assert.True(Course.WaitWindow("The Downlaod Manager is already open.", 30), "no message")
-            Course.Xdo("key Return")
+            Xdo("key Return")
             Assert.True(Second.WaitForExit(20000), "second instance did not exit")
         End Using
     End Sub
