@@ -144,7 +144,7 @@ Public Class PageTests
         settings("DownloadsURL") = "http://127.0.0.1:9/Downloads/"
         Using host As PlayerHost = StartPlayer()
             Assert.False(host.Field(Of Boolean)("WorkOnline"))
-            host.SetField("TrialMode", 0)
+            Assert.Equal(1, host.Field(Of Integer)("TrialMode"))
             Click(host, "SearchButton_Click", "Offline.htm")
             Assert.True(host.Field(Of Panel)("WebPanel").Visible)
             Assert.Equal({"Offline.htm"}, loaded)

@@ -146,6 +146,7 @@ Public Class RegistrationTests
             Click(host, "EmailRegNextButtonPictureBox_Click")
             Dim keyLabel As Label = host.Field(Of Label)("ValidEKeyLabel")
             Assert.True(keyLabel.Visible)
+            Assert.Equal("This is not a valid key!", keyLabel.Text)
             Assert.Equal(Color.Red, keyLabel.ForeColor)
             Assert.False(host.Field(Of Label)("ValidEAuthCodeLabel").Visible)
             Assert.Equal(1, host.Field(Of Integer)("TrialMode"))
@@ -468,12 +469,14 @@ Public Class RegistrationTests
             host.Call("LoadMovie")
             Assert.False(postReview.Visible)
 
-            ' Offline (the start could not reach the server), the review opens the offline page.
+            ' Offline (the start could not reach the server), the review opens the offline page, and the trial keeps it.
             Assert.False(host.Field(Of Boolean)("WorkOnline"))
-            host.SetField("TrialMode", 0)
+            Assert.Equal(1, host.Field(Of Integer)("TrialMode"))
             Click(host, "PostReviewPictureBox_Click")
             Dim browser As WebBrowser = host.Field(Of WebBrowser)("WebBrowser1")
-            Assert.True(host.Pump(Function() browser.Document IsNot Nothing AndAlso browser.Document.Title = "Offline"))
+            Assert.True(host.Pump(Function() browser.Document IsNot Nothing AndAlso browser.Document.Title = "Blank"))
+            host.Pump(Function() False, 500)
+            Assert.EndsWith("Offline.htm", browser.Url.AbsolutePath)
         End Using
     End Sub
 

@@ -718,7 +718,7 @@ Partial Class Form1
         Me.ValidEKeyLabel.Name = "ValidEKeyLabel"
         Me.ValidEKeyLabel.Size = New System.Drawing.Size(276, 24)
         Me.ValidEKeyLabel.TabIndex = 26
-        Me.ValidEKeyLabel.Text = "- Your First and Last Name"
+        Me.ValidEKeyLabel.Text = "This is not a valid key!"
         Me.ValidEKeyLabel.Visible = False
         '
         'LinkLabel1
