@@ -14,6 +14,18 @@ Public Module ChildPrograms
         End Using
     End Function
 
+    ''' <summary>The id of the first visible window whose title matches Pattern (a regular expression, as
+    ''' xdotool takes it), "" when none comes within Seconds.</summary>
+    Public Function WaitForWindow(ByVal Pattern As String, Optional ByVal Seconds As Integer = 60) As String
+        Dim Until As DateTime = DateTime.Now.AddSeconds(Seconds)
+        Do
+            Dim Found As String = Xdo("search --onlyvisible --name """ & Pattern & """").Split(ControlChars.Lf)(0)
+            If Found <> "" Then Return Found
+            Threading.Thread.Sleep(250)
+        Loop While DateTime.Now < Until
+        Return ""
+    End Function
+
     ''' <summary>
     ''' The mono runtime under a link named after the program, in Folder. Mono names other processes
     ''' after the file of their runtime, so a program's single-instance check only sees a second copy

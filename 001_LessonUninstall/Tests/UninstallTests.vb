@@ -56,12 +56,7 @@ Public Class UninstallTests
         psi.EnvironmentVariables("MONO_IOMAP") = "all"
         Using p = Process.Start(psi)
             Try
-                Dim win As String = ""
-                Dim until = DateTime.Now.AddSeconds(60)
-                While win = "" AndAlso DateTime.Now < until
-                    Threading.Thread.Sleep(500)
-                    win = Xdo("search --onlyvisible --name ""^Lesson Uninstaller for Inventor 2020 Training$""").Split(ControlChars.Lf)(0)
-                End While
+                Dim win As String = WaitForWindow("^Lesson Uninstaller for Inventor 2020 Training$")
                 Assert.NotEqual("", win)
                 Threading.Thread.Sleep(1000)
                 ' Mono scales the form from its 804 x 318 design size; scale the designer coordinates the same way.

@@ -16,11 +16,7 @@ Public Class ControlsTests
         PlayerHost.Install(appPath)
         control = Path.Combine(appPath, "Support", "Control")
         dataPath = Path.Combine(PlayerHost.CommonAppPath, "Support", "Data")
-        Dim sizes As New List(Of String)
-        For Each lesson As String In {"Inv2020T01", "Inv2020T02", "Inv2020T03"}
-            sizes.Add(Lessons.MakeArchive(dataPath, lesson, 100.2).ToString())
-        Next
-        File.WriteAllLines(Path.Combine(dataPath, "Inv2020TS01.ENCRYPTED"), sizes)
+        Lessons.MakeTrialLessons(dataPath, 100.2, 100.2, 100.2)
         ' A lesson-list page and its clean copy, with the first trial lesson's row.
         Directory.CreateDirectory(Path.Combine(control, "HTML"))
         For Each page As String In {"LLAC1.html", "LLAC1Temp.html"}

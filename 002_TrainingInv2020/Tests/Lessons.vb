@@ -43,4 +43,14 @@ Public Module Lessons
         Return New FileInfo(archive).Length
     End Function
 
+    ''' <summary>Makes the trial lessons' archives Inv2020T01, Inv2020T02, ... in folder, one a clip length,
+    ''' and writes their sizes to the size list Inv2020TS01.ENCRYPTED there.</summary>
+    Public Sub MakeTrialLessons(ByVal folder As String, ParamArray seconds() As Double)
+        Dim sizes As New List(Of String)
+        For i As Integer = 0 To seconds.Length - 1
+            sizes.Add(MakeArchive(folder, "Inv2020T0" & (i + 1), seconds(i)).ToString())
+        Next
+        File.WriteAllLines(Path.Combine(folder, "Inv2020TS01.ENCRYPTED"), sizes)
+    End Sub
+
 End Module

@@ -22,11 +22,7 @@ Public Class PageTests
         settings("TemplatesURL") = server.ProxyUrl & "Downloads/Templates/"
         settings("RegistrationURL") = server.ProxyUrl & "Downloads/Templates/course_T1_registration.php?$kcp="
         PlayerHost.Install(appPath)
-        Dim sizes As New List(Of String)
-        For i As Integer = 1 To 3
-            sizes.Add(Lessons.MakeArchive(dataPath, "Inv2020T0" & i, i * 10).ToString())
-        Next
-        File.WriteAllLines(Path.Combine(dataPath, "Inv2020TS01.ENCRYPTED"), sizes)
+        Lessons.MakeTrialLessons(dataPath, 10, 20, 30)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

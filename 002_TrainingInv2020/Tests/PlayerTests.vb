@@ -15,18 +15,9 @@ Public Class PlayerTests
         PlayerHost.Uninstall(appPath)
     End Sub
 
-    ''' <summary>Makes the trial lessons' archives and writes their sizes to the size list.</summary>
-    Private Sub MakeTrialLessons(ParamArray seconds() As Double)
-        Dim sizes As New List(Of String)
-        For i As Integer = 0 To seconds.Length - 1
-            sizes.Add(Lessons.MakeArchive(dataPath, "Inv2020T0" & (i + 1), seconds(i)).ToString())
-        Next
-        File.WriteAllLines(Path.Combine(dataPath, "Inv2020TS01.ENCRYPTED"), sizes)
-    End Sub
-
     <Fact>
     Public Sub TrialStartPlaysTheFirstLesson()
-        MakeTrialLessons(12.5, 20, 30)
+        Lessons.MakeTrialLessons(dataPath, 12.5, 20, 30)
         Using host As New PlayerHost()
             host.Start()
             Dim player As AxWindowsMediaPlayer = host.Field(Of AxWindowsMediaPlayer)("Player1")
@@ -44,7 +35,7 @@ Public Class PlayerTests
 
     <Fact>
     Public Sub ArchiveOfTheWrongSizeOrMissingPlaysNotFoundAndStartsTheDownloadManager()
-        MakeTrialLessons(12.5, 20, 30)
+        Lessons.MakeTrialLessons(dataPath, 12.5, 20, 30)
         File.AppendAllText(Path.Combine(dataPath, "Inv2020T01.ENCRYPTED"), "x")
         File.Delete(Path.Combine(dataPath, "Inv2020T03.ENCRYPTED"))
         Using host As New PlayerHost()
@@ -57,7 +48,7 @@ Public Class PlayerTests
 
     <Fact>
     Public Sub CloseKeepsTheLessonAndWindowSizeForTheNextStart()
-        MakeTrialLessons(12.5, 20, 30)
+        Lessons.MakeTrialLessons(dataPath, 12.5, 20, 30)
         Using host As New PlayerHost()
             host.Start()
             host.Call("NextButtonWasClicked")

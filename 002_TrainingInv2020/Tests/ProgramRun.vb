@@ -1,5 +1,5 @@
 ' Test helper: runs the programs in the test's bin folder as child processes with mono, the way
-' the user starts them, and finds their windows on the X display with xdotool.
+' the user starts them.
 Public Module ProgramRun
 
     Private ReadOnly RuntimeFolder As String = Path.Combine(Path.GetTempPath(), "player-runtime-" & Guid.NewGuid().ToString("N"))
@@ -22,17 +22,6 @@ Public Module ProgramRun
             Assert.True(program.WaitForExit(60000), exe & " did not end")
         End Using
     End Sub
-
-    ''' <summary>The id of the first window whose title is exactly the name, "" when none comes in time.</summary>
-    Public Function WaitForWindow(ByVal name As String, Optional ByVal timeoutMs As Integer = 60000) As String
-        Dim watch As Stopwatch = Stopwatch.StartNew()
-        Do
-            Dim found As String = Xdo("search --name ""^" & name & "$""").Split({ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries).FirstOrDefault()
-            If found <> "" Then Return found
-            Threading.Thread.Sleep(200)
-        Loop While watch.ElapsedMilliseconds < timeoutMs
-        Return ""
-    End Function
 
     ''' <summary>Ends the process and the processes it started (ObtaLia.exe), by id.</summary>
     Public Sub KillTree(ByVal program As Process)

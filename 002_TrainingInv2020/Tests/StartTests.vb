@@ -15,7 +15,7 @@ Public Class StartTests
         Dim first As Process = ProgramRun.Start("TrainingInv2020.exe")
         Dim second As Process = Nothing
         Try
-            Assert.NotEqual("", ProgramRun.WaitForWindow("Trial Version"))
+            Assert.NotEqual("", WaitForWindow("^Trial Version$"))
             Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(PlayerHost.RegistryKeyName)
                 Assert.Equal(PlayerHost.InstallFolder, key.GetValue("InstallLocation"))
                 Assert.Equal(UserFolder, key.GetValue("AppPath"))
@@ -25,7 +25,7 @@ Public Class StartTests
             Assert.Matches("^[0-9]+L[A-Z]{3}$", Assert.Single(installCode))
 
             second = ProgramRun.Start("TrainingInv2020.exe")
-            Dim message As String = ProgramRun.WaitForWindow("The course is already open.")
+            Dim message As String = WaitForWindow("^The course is already open.$")
             Assert.NotEqual("", message)
             Xdo("key --window " & message & " Return")
             Assert.True(second.WaitForExit(20000))

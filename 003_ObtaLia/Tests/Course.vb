@@ -161,16 +161,6 @@ Public Class Course
 
     Private ReadOnly Started As New List(Of Process)
 
-    ''' <summary>Waits for a window whose title contains Title; True when it appears within Seconds.</summary>
-    Public Shared Function WaitWindow(ByVal Title As String, ByVal Seconds As Integer) As Boolean
-        Dim Until As DateTime = DateTime.Now.AddSeconds(Seconds)
-        Do While DateTime.Now < Until
-            If Xdo("search --name """ & Title & """") <> "" Then Return True
-            Thread.Sleep(250)
-        Loop
-        Return False
-    End Function
-
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each p As Process In Started
             If Not p.HasExited Then p.Kill()
