@@ -52,6 +52,22 @@ Public Class RegisteredTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LessonPageMissingFromTheCourseFolderIsSkippedThereAndFetchedFromTheHtmlFolder()
+        Using c As New Course()
+            c.Lay("Inventor 2020 - Solid Modeling", {"1001011"}, {100})
+            Course.WriteLines(Path.Combine(c.Data, "Inv2020SM01.ENCRYPTED"), "Page1", "Page2", "Page3")
+            c.Server.AddFile("Downloads/Inv2010MJHTML/Page3.htm", Text.Encoding.ASCII.GetBytes("<title>Page3</title>"))
+            c.Start()
+            Assert.True(WaitForWindow("Please close this window", 30) <> "", "the install did not finish")
+            Dim Until As DateTime = DateTime.Now.AddSeconds(15)
+            Do Until File.Exists(Path.Combine(c.Html, "Page3.htm")) OrElse DateTime.Now > Until
+                Threading.Thread.Sleep(250)
+            Loop
+            Assert.True(File.Exists(Path.Combine(c.Html, "Page3.htm")), "Page3.htm was not fetched")
+        End Using
+    End Sub
+
 End Class
 
 Public Class ErrorPathTests
@@ -70,7 +86,10 @@ Public Class ErrorPathTests
         Using c As New Course()
             c.Lay("", {"1001011"}, {100})
             File.Delete(Path.Combine(c.AppPath, "Support", "Control", "MasterTrialAC.txt"))
-            Assert.Equal("MasterTrialAC file was not found!", c.Run(3)("FileDownloadNameLabel"))
+            Dim Seen = c.Run(3)
+            Assert.Equal("MasterTrialAC file was not found!", Seen("FileDownloadNameLabel"))
+            Assert.Equal("True", Seen("Closed"))
+            Assert.True(File.Exists(Path.Combine(c.Html, "LLAC9.html")), "the install stopped at the message")
         End Using
         Using c As New Course()
             c.Lay("Inventor 2020 - Solid Modeling", {"1001011"}, {100})
@@ -87,6 +106,18 @@ Public Class ErrorPathTests
             File.WriteAllBytes(Path.Combine(c.Data, "1001021.ENCRYPTED"), Course.Bytes(7))
             Assert.Equal("True", c.Run(20)("Closed"))
             Assert.Equal(420, New FileInfo(Path.Combine(c.Data, "1001021.ENCRYPTED")).Length)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LessonArrivingAtAnotherSizeIsDroppedAndTheInstallGoesOn()
+        Using c As New Course()
+            c.Lay("", {"1001011", "1001021"}, {300, 420})
+            c.Server.AddFile("Downloads/Inv2020/Data/1001011.ENCRYPTED", Course.Bytes(301))
+            Assert.True(c.Start().WaitForExit(30000), "ObtaLia did not finish")
+            Assert.False(File.Exists(Path.Combine(c.Data, "1001011.ENCRYPTED")))
+            Assert.Equal(420, New FileInfo(Path.Combine(c.Data, "1001021.ENCRYPTED")).Length)
+            Assert.True(File.Exists(Path.Combine(c.Html, "LLAC9.html")))
         End Using
     End Sub
 
@@ -112,12 +143,13 @@ Public Class SingleInstanceTests
     Public Sub SecondInstanceSaysOnlyOneAndExits()
         Using c As New Course()
             c.Lay("Inventor 2020 - Solid Modeling", {"1001011"}, {100})
-            c.Start()
+            Dim First As Process = c.Start()
             Assert.True(WaitForWindow("Please close this window") <> "", "first instance did not finish")
             Dim Second As Process = c.Start()
             Assert.True(WaitForWindow("The Downlaod Manager is already open.", 30) <> "", "no message")
             Xdo("key Return")
             Assert.True(Second.WaitForExit(20000), "second instance did not exit")
+            Assert.False(First.WaitForExit(2000), "the second instance ended the first")
         End Using
     End Sub
 

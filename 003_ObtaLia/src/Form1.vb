@@ -234,8 +234,7 @@ Public Class Form1
         Me.Refresh()
 
         i = HTMLMasterLessons
-        ' The index advances only once the file is on disk, so a missing page is requested again
-        ' on the next pass.
+        ' Each missing page is requested once, and the index advances whether or not it arrived.
         Do While i < SuperMasterCount
 
             If HTMLMasterLessons < SuperMasterCount Then SuperMasterComboBox.SelectedIndex = HTMLMasterLessons
@@ -246,6 +245,8 @@ Public Class Form1
                 i = HTMLMasterLessons
             Else
                 DownloadCourseHTMLFile(HTMLFile)
+                HTMLMasterLessons = HTMLMasterLessons + 1
+                i = HTMLMasterLessons
             End If
         Loop
 
@@ -456,8 +457,9 @@ Public Class Form1
     ''' Handles the one lesson at index MasterLesson. MasterComboBox, NewComboBox and
     ''' FileSizeComboBox are parallel lists, where the same index means the same lesson. NewComboBox
     ''' holds the file name without extension, and FileSizeComboBox holds the expected size in bytes
-    ''' as text. A file of matching size advances MasterLesson. A file of the wrong size is deleted
-    ''' without advancing, so the next pass fetches it again.
+    ''' as text. A file already there advances MasterLesson when its size matches; one of the wrong
+    ''' size is deleted without advancing, so the next pass fetches it again. A fetched file
+    ''' advances MasterLesson whatever its size, and one of the wrong size is deleted.
     ''' </summary>
     Private Sub DownloadFiles()
 
@@ -501,12 +503,11 @@ Public Class Form1
                 FileSize = 0
             End If
 
-            If FileSize = FileSizeComboBox.Text Then
-                MasterLesson = MasterLesson + 1 ' checks to see if the file downloaded is the right size.
-            ElseIf File.Exists(DataPath & NewComboBox.Text & ".ENCRYPTED") Then ' if the file is not the right size, the file is deleted
+            If FileSize <> FileSizeComboBox.Text And File.Exists(DataPath & NewComboBox.Text & ".ENCRYPTED") Then ' if the file downloaded is not the right size, the file is deleted
                 File.SetAttributes(DataPath & NewComboBox.Text & ".ENCRYPTED", FileAttributes.Normal)
                 File.Delete(DataPath & NewComboBox.Text & ".ENCRYPTED")
             End If
+            MasterLesson = MasterLesson + 1 ' the next lesson follows whether or not this one arrived at its size.
 
             If NewComboBoxText.Length = 7 Then
                 NewComboBoxText = NewComboBoxText.Remove(5, 2) ' removes the 01 from the 6 digit lessons to match the "Course Completed" lessons
@@ -848,14 +849,14 @@ Public Class Form1
             If File.Exists(ControlPath & "MasterTrialAC.txt") Then
                 LoadComboBox(MasterComboBox, ControlPath & "MasterTrialAC.txt")
                 MasterComboBox.SelectedIndex = 0
+                ' Drops the last line of the trial list. The same index is removed from ComboBox1
+                ' below.
+                LastComboBoxItemsCount = MasterComboBox.Items.Count - 1
+                MasterComboBox.Items.RemoveAt(LastComboBoxItemsCount)
             Else
                 FileDownloadNameLabel.Visible = True
                 FileDownloadNameLabel.Text = "MasterTrialAC file was not found!"
             End If
-            ' Drops the last line of the trial list. The same index is removed from ComboBox1
-            ' below.
-            LastComboBoxItemsCount = MasterComboBox.Items.Count - 1
-            MasterComboBox.Items.RemoveAt(LastComboBoxItemsCount)
         Else ' load the master file for the course
             If File.Exists(DataPath & CADAbbreviated & "MM01.ENCRYPTED") Then
                 LoadComboBox(MasterComboBox, DataPath & CADAbbreviated & "MM01.ENCRYPTED")
@@ -920,11 +921,11 @@ Public Class Form1
                     TabLabel1.Text = "Trial Course"
                     TabLabel1.Visible = True
                     TabLabel1.BackColor = Color.LawnGreen
+                    ComboBox1.Items.RemoveAt(LastComboBoxItemsCount)
                 Else
                     FileDownloadNameLabel.Visible = True
                     FileDownloadNameLabel.Text = "MasterTrialAC file was not found!"
                 End If
-                ComboBox1.Items.RemoveAt(LastComboBoxItemsCount)
             Else
                 If File.Exists(DataPath & MasterTextFile1) Then
                     LoadComboBox(ComboBox1, DataPath & MasterTextFile1)
@@ -1093,6 +1094,7 @@ Public Class Form1
             MasterComboBox.SelectedIndex = MasterLesson
             NewComboBox.SelectedIndex = MasterLesson
             FileSizeComboBox.SelectedIndex = MasterLesson
+            FileCopiedIsMissing = False
 
             If File.Exists(DataPath & NewComboBox.Text & ".ENCRYPTED") Then  'Checks to see if the file is in the right location.
 
@@ -1128,9 +1130,10 @@ Public Class Form1
 
                 If FileSize = FileSizeComboBox.Text And Not FileCopiedIsMissing Then ' Checks to see if the file is the correct size.
                     MasterLesson = MasterLesson + 1
-                ElseIf File.Exists(DataPath & NewComboBox.Text & ".ENCRYPTED") And Not FileCopiedIsMissing Then ' deletes the file if it is not the right size.
+                ElseIf File.Exists(DataPath & NewComboBox.Text & ".ENCRYPTED") And Not FileCopiedIsMissing Then ' deletes the file if it is not the right size and moves to the next file.
                     File.SetAttributes(DataPath & NewComboBox.Text & ".ENCRYPTED", FileAttributes.Normal)
                     File.Delete(DataPath & NewComboBox.Text & ".ENCRYPTED")
+                    MasterLesson = MasterLesson + 1
                 End If
 
             End If
@@ -1174,7 +1177,7 @@ Public Class Form1
         GrowBarPanel.Width = 1
         CompleteLabel.Text = "0% Complete"
         ' places HTML course lessons into the rigth location if needed
-        Do While CourseNameCount <> 0
+        Do While CourseNameCount > 0
             SuperMasterComboBox.SelectedIndex = CourseNameCount
             NewComboBoxText = SuperMasterComboBox.Text
             If Not File.Exists(HTMLPath & NewComboBoxText & ".htm") Then
@@ -1301,9 +1304,9 @@ Public Class Form1
             Me.Close()
         End Try
 
-        ' Runs even after a failed download. A redirected page is removed, and any copy saved as
-        ' temp.html is put back.
-        If FileRedirected(destinationPath) Then
+        ' Runs even after a failed download. A redirected page is removed, and when no page is
+        ' left, any copy saved as temp.html is put back.
+        If FileRedirected(destinationPath) Or Not File.Exists(destinationPath) Then
             If File.Exists(destinationPath) Then
                 File.SetAttributes(destinationPath, FileAttributes.Normal)
                 File.Delete(destinationPath)
@@ -1468,11 +1471,13 @@ Public Class Form1
         Dim WidthOfProgressArea As Integer = ProgressPanel.Width - 2
         Dim PercentComplete1 As Integer = 0
 
-        Do While SuperMasterCount <> 0
+        Do While SuperMasterCount > 0
             SuperMasterComboBox.SelectedIndex = SuperMasterCount
             NewComboBoxText = SuperMasterComboBox.Text
             If Not File.Exists(HTMLPath & NewComboBoxText & ".htm") Then
                 AreFilesDownloaded = False
+                ' The missing page stays selected for Timer5 to fetch.
+                Exit Do
             End If
             SuperMasterCount = SuperMasterCount - 1
             PercentComplete = ((MaxMasterCount - SuperMasterCount) * 100) / MaxMasterCount
@@ -1488,13 +1493,14 @@ Public Class Form1
     End Function
 
     ''' <summary>
-    ''' The name list includes this process, so closing also ends this one.
+    ''' The name list includes this process, so closing also ends this one and any copy started
+    ''' after it; a copy started before it, such as the one a second instance found running, is left.
     ''' </summary>
     Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         ' eliminates duplicate process from running simultaneously
 
         For Each p As Process In Process.GetProcessesByName("ObtaLia")
-            p.Kill()
+            If p.StartTime >= Process.GetCurrentProcess().StartTime Then p.Kill()
         Next
 
     End Sub
