@@ -208,6 +208,9 @@ Public Class ControlsTests
             Assert.True(panel.Visible)
             Click(host, "ShortCutKeyButton_Click")
             Assert.False(panel.Visible)
+            Dim play As ComboBox = host.Field(Of ComboBox)("PlayShortCutComboBox")
+            play.SelectedIndex = play.Items.IndexOf("Y")
+            host.Call("PlayShortCutComboBox_SelectionChangeCommitted", play, EventArgs.Empty)
             For Each choice As String In choices
                 Dim name As String = choice.Split(":"c)(0), letter As String = choice.Split(":"c)(1)
                 Dim box As ComboBox = host.Field(Of ComboBox)(name & "ShortCutComboBox")
@@ -216,6 +219,9 @@ Public Class ControlsTests
                 Assert.Equal(letter, box.Text)
                 Assert.Equal(letter, Lines(name & "Shortcut.txt")(0))
             Next
+            ' Play moved on from Y, so Alt+Y is free again.
+            Assert.NotEqual(0, TrainingInv2020.Form1.RegisterHotKey(New IntPtr(1), 1, 1, Keys.Y))
+            TrainingInv2020.Form1.UnregisterHotKey(New IntPtr(1), 1)
         End Using
         Using host As New PlayerHost()
             host.Start()

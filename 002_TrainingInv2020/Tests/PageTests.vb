@@ -74,6 +74,7 @@ Public Class PageTests
         Using host As PlayerHost = StartPlayer()
             Click(host, "LessonsButton_Click", "LLAC0.html")
             Assert.True(host.Field(Of Panel)("WebPanel").Visible)
+            Assert.True(host.Field(Of ComboBox)("LessonsComboBox").Visible)
 
             Open(host, Path.Combine(appPath, "Support", "Control", "HTML", "Extrude and Revolve.htm"))
             Assert.Equal("Extrude and Revolve", host.Field(Of ComboBox)("MasterComboBox").Text)

@@ -295,7 +295,7 @@ Partial Public Class Form1
         PlayButton.Image = My.Resources.PlayUp
         WebBrowser1.Navigate(AppPath + "\Support\Control\HTML\LLAC0.html")
         WebPanel.Visible = True
-        LessonsComboBox.Visible = False
+        LessonsComboBox.Visible = True
         HideHelpPanel()
         ShowLines()
 
@@ -309,7 +309,7 @@ Partial Public Class Form1
         PlayButton.Image = My.Resources.PlayUp
         WebBrowser1.Navigate(AppPath + "\Support\Control\HLAC.html")
         WebPanel.Visible = True
-        ' The history list stays visible over the page, while the lessons list is hidden.
+        ' The history list stays visible over the page, as the lessons list does over its own.
         HistoryComboBox.Visible = True
         HideHelpPanel()
         ShowLines()

@@ -103,6 +103,7 @@ Partial Public Class Form1
 
         If Not rkApp Is Nothing Then
             TheCourseInstallLocation = rkApp.GetValue("InstallLocation")
+            rkApp.Close()
         End If
 
         If TheCourseInstallLocation = "" Then

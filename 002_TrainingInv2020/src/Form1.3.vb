@@ -4,8 +4,8 @@ Partial Public Class Form1
     Inherits Form
 
     ''' <summary>
-    ''' Registers one global hotkey per action from the letter shown in each combo box, with ids
-    ''' Play 100, Next 200, Back 300, StepBack 400 and StepForward 500. Modifier 1 is MOD_ALT, so
+    ''' Releases and registers again one global hotkey per action from the letter shown in each combo
+    ''' box, with ids Play 100, Next 200, Back 300, StepBack 400 and StepForward 500. Modifier 1 is MOD_ALT, so
     ''' choosing "P" for Play registers Alt+P. Keys.A to Keys.Z equal the virtual-key codes 65 to
     ''' 90, which is why the enum value passes straight through as vk. The system refuses a
     ''' combination that is already registered, so if two actions share a letter, the later
@@ -19,6 +19,10 @@ Partial Public Class Form1
         Dim StepBackKey As String = StepBackShortCutComboBox.Text
         Dim StepForwardKey As String = StepForwardShortCutComboBox.Text
 
+        ' The letters registered before are released, so a letter that was changed is free again.
+        For id As Integer = 100 To 500 Step 100
+            UnregisterHotKey(Handle, id)
+        Next
 
         ' Text that is empty, or is not one of the letters A to Z, matches no branch, and that
         ' action gets no hotkey on this pass.
