@@ -1276,7 +1276,7 @@ Public Class Form1
         Dim i As Integer = 100
         Dim CommonDataLocation As String = CommonDataPath
         'The start of the progress bar is at 50 since all of the WMV files are gone now
-        Dim CountINumber As Integer = 50
+        Dim BarWidth As Integer = 50
         Dim YCounter As Integer = 0
         'It will take an x amount of cycles to delete all of the files, so the remaining width
         'of the progress bar is divided into one set for each course
@@ -1311,13 +1311,13 @@ Public Class Form1
 
             ' The bar moves one pixel per file number tried, up to the ceiling. The 100 iterations
             ' per course are enough to add the full 50.
-            If CountINumber < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                CountINumber += 1
-                ' The percentage is taken of 448, not of the bar width. At CountINumber = 100 it
+                BarWidth += 1
+                ' The percentage is taken of 448, not of the bar width. At BarWidth = 100 it
                 ' is 100 / 448 * 100 = 22.32, shown as 22.
-                YCounter = (CountINumber / z * 100)
-                GrowBar1.Width = CountINumber
+                YCounter = (BarWidth / z * 100)
+                GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
                 GrowLabel1A.Refresh()
@@ -1358,11 +1358,11 @@ Public Class Form1
                 End If
             End If
 
-            If CountINumber < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                CountINumber += 1
-                YCounter = (CountINumber / z * 100)
-                GrowBar1.Width = CountINumber
+                BarWidth += 1
+                YCounter = (BarWidth / z * 100)
+                GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
                 GrowLabel1A.Refresh()
@@ -1400,11 +1400,11 @@ Public Class Form1
                 End If
             End If
 
-            If CountINumber < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                CountINumber += 1
-                YCounter = (CountINumber / z * 100)
-                GrowBar1.Width = CountINumber
+                BarWidth += 1
+                YCounter = (BarWidth / z * 100)
+                GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
                 GrowLabel1A.Refresh()
@@ -1442,11 +1442,11 @@ Public Class Form1
                 End If
             End If
 
-            If CountINumber < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                CountINumber += 1
-                YCounter = (CountINumber / z * 100)
-                GrowBar1.Width = CountINumber
+                BarWidth += 1
+                YCounter = (BarWidth / z * 100)
+                GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
                 GrowLabel1A.Refresh()
@@ -1484,11 +1484,11 @@ Public Class Form1
                 End If
             End If
 
-            If CountINumber < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                CountINumber += 1
-                YCounter = (CountINumber / z * 100)
-                GrowBar1.Width = CountINumber
+                BarWidth += 1
+                YCounter = (BarWidth / z * 100)
+                GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
                 GrowLabel1A.Refresh()
@@ -1526,11 +1526,11 @@ Public Class Form1
                 End If
             End If
 
-            If CountINumber < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                CountINumber += 1
-                YCounter = (CountINumber / z * 100)
-                GrowBar1.Width = CountINumber
+                BarWidth += 1
+                YCounter = (BarWidth / z * 100)
+                GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
                 GrowLabel1A.Refresh()
@@ -1568,11 +1568,11 @@ Public Class Form1
                 End If
             End If
 
-            If CountINumber < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                CountINumber += 1
-                YCounter = (CountINumber / z * 100)
-                GrowBar1.Width = CountINumber
+                BarWidth += 1
+                YCounter = (BarWidth / z * 100)
+                GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
                 GrowLabel1A.Refresh()
@@ -1610,11 +1610,11 @@ Public Class Form1
                 End If
             End If
 
-            If CountINumber < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                CountINumber += 1
-                YCounter = (CountINumber / z * 100)
-                GrowBar1.Width = CountINumber
+                BarWidth += 1
+                YCounter = (BarWidth / z * 100)
+                GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
                 GrowLabel1A.Refresh()
@@ -1653,11 +1653,11 @@ Public Class Form1
                 End If
             End If
 
-            If CountINumber < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                CountINumber += 1
-                YCounter = (CountINumber / z * 100)
-                GrowBar1.Width = CountINumber
+                BarWidth += 1
+                YCounter = (BarWidth / z * 100)
+                GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
                 GrowLabel1A.Refresh()
@@ -1695,11 +1695,11 @@ Public Class Form1
                 End If
             End If
 
-            If CountINumber < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                CountINumber += 1
-                YCounter = (CountINumber / z * 100)
-                GrowBar1.Width = CountINumber
+                BarWidth += 1
+                YCounter = (BarWidth / z * 100)
+                GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
                 GrowLabel1A.Refresh()
@@ -1737,11 +1737,11 @@ Public Class Form1
                 End If
             End If
 
-            If CountINumber < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                CountINumber += 1
-                YCounter = (CountINumber / z * 100)
-                GrowBar1.Width = CountINumber
+                BarWidth += 1
+                YCounter = (BarWidth / z * 100)
+                GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
                 GrowLabel1A.Refresh()
@@ -1779,11 +1779,11 @@ Public Class Form1
                 End If
             End If
 
-            If CountINumber < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                CountINumber += 1
-                YCounter = (CountINumber / z * 100)
-                GrowBar1.Width = CountINumber
+                BarWidth += 1
+                YCounter = (BarWidth / z * 100)
+                GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
                 GrowLabel1A.Refresh()
@@ -1821,11 +1821,11 @@ Public Class Form1
                 End If
             End If
 
-            If CountINumber < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                CountINumber += 1
-                YCounter = (CountINumber / z * 100)
-                GrowBar1.Width = CountINumber
+                BarWidth += 1
+                YCounter = (BarWidth / z * 100)
+                GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
                 GrowLabel1A.Refresh()
@@ -1863,11 +1863,11 @@ Public Class Form1
                 End If
             End If
 
-            If CountINumber < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                CountINumber += 1
-                YCounter = (CountINumber / z * 100)
-                GrowBar1.Width = CountINumber
+                BarWidth += 1
+                YCounter = (BarWidth / z * 100)
+                GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
                 GrowLabel1A.Refresh()
@@ -1905,11 +1905,11 @@ Public Class Form1
                 End If
             End If
 
-            If CountINumber < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                CountINumber += 1
-                YCounter = (CountINumber / z * 100)
-                GrowBar1.Width = CountINumber
+                BarWidth += 1
+                YCounter = (BarWidth / z * 100)
+                GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
                 GrowLabel1A.Refresh()
