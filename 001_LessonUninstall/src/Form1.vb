@@ -224,15 +224,15 @@ Public Class Form1
         ' course loops run whatever MaxNumCourses is.
         Dim DeleteNum As Integer = i
         Dim CommonDataLocation As String = CommonDataPath
-        ' x is the bar width in pixels. It starts at 1 to match the width set in Form1_Load.
-        Dim x As Integer = 1
+        ' BarWidth starts at 1 to match the width set in Form1_Load.
+        Dim BarWidth As Integer = 1
         Dim YCounter As Integer = 0
         ' 498 is the inner width of the 500-pixel GrowPanel2 after its one-pixel FixedSingle
         ' border on each side.
-        Dim z As Integer = 498
+        Dim FullWidth As Integer = 498
         ' 498 / 9 is 55.33 as a Double. Assigning it to an Integer rounds it to 55, the number of
         ' pixels each course may add to the bar.
-        Dim Repeats As Integer = z / MaxNumCourses
+        Dim Repeats As Integer = FullWidth / MaxNumCourses
         ' CountHolder keeps the per-course step of 55 while Repeats grows into a running ceiling.
         Dim CountHolder As Integer = Repeats
 
@@ -286,13 +286,13 @@ Public Class Form1
             ' The bar advances one pixel per lesson number tried, but only up to the current
             ' ceiling. Each course's 150 iterations therefore add at most 55 pixels, and course 1
             ' stops at width 55.
-            If x < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                x += 1
-                GrowBar2.Width = x
-                ' The percentage is taken of 498 and rounded on conversion to Integer. At x = 55
+                BarWidth += 1
+                GrowBar2.Width = BarWidth
+                ' The percentage is taken of 498 and rounded on conversion to Integer. At BarWidth = 55
                 ' it is 55 / 498 * 100 = 11.04, shown as 11.
-                YCounter = (x / z * 100)
+                YCounter = (BarWidth / FullWidth * 100)
                 GrowLabel2A.Text = YCounter.ToString & "% Complete"
                 GrowLabel2B.Text = YCounter.ToString & "% Complete"
                 ' The deletions run on the UI thread, so the form does not repaint until the click
@@ -338,11 +338,11 @@ Public Class Form1
                 End If
             End If
 
-            If x < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                x += 1
-                GrowBar2.Width = x
-                YCounter = (x / z * 100)
+                BarWidth += 1
+                GrowBar2.Width = BarWidth
+                YCounter = (BarWidth / FullWidth * 100)
                 GrowLabel2A.Text = YCounter.ToString & "% Complete"
                 GrowLabel2B.Text = YCounter.ToString & "% Complete"
                 GrowLabel2A.Refresh()
@@ -381,11 +381,11 @@ Public Class Form1
                 End If
             End If
 
-            If x < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                x += 1
-                GrowBar2.Width = x
-                YCounter = (x / z * 100)
+                BarWidth += 1
+                GrowBar2.Width = BarWidth
+                YCounter = (BarWidth / FullWidth * 100)
                 GrowLabel2A.Text = YCounter.ToString & "% Complete"
                 GrowLabel2B.Text = YCounter.ToString & "% Complete"
                 GrowLabel2A.Refresh()
@@ -424,11 +424,11 @@ Public Class Form1
                 End If
             End If
 
-            If x < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                x += 1
-                GrowBar2.Width = x
-                YCounter = (x / z * 100)
+                BarWidth += 1
+                GrowBar2.Width = BarWidth
+                YCounter = (BarWidth / FullWidth * 100)
                 GrowLabel2A.Text = YCounter.ToString & "% Complete"
                 GrowLabel2B.Text = YCounter.ToString & "% Complete"
                 GrowLabel2A.Refresh()
@@ -467,11 +467,11 @@ Public Class Form1
                 End If
             End If
 
-            If x < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                x += 1
-                GrowBar2.Width = x
-                YCounter = (x / z * 100)
+                BarWidth += 1
+                GrowBar2.Width = BarWidth
+                YCounter = (BarWidth / FullWidth * 100)
                 GrowLabel2A.Text = YCounter.ToString & "% Complete"
                 GrowLabel2B.Text = YCounter.ToString & "% Complete"
                 GrowLabel2A.Refresh()
@@ -510,11 +510,11 @@ Public Class Form1
                 End If
             End If
 
-            If x < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                x += 1
-                GrowBar2.Width = x
-                YCounter = (x / z * 100)
+                BarWidth += 1
+                GrowBar2.Width = BarWidth
+                YCounter = (BarWidth / FullWidth * 100)
                 GrowLabel2A.Text = YCounter.ToString & "% Complete"
                 GrowLabel2B.Text = YCounter.ToString & "% Complete"
                 GrowLabel2A.Refresh()
@@ -553,11 +553,11 @@ Public Class Form1
                 End If
             End If
 
-            If x < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                x += 1
-                GrowBar2.Width = x
-                YCounter = (x / z * 100)
+                BarWidth += 1
+                GrowBar2.Width = BarWidth
+                YCounter = (BarWidth / FullWidth * 100)
                 GrowLabel2A.Text = YCounter.ToString & "% Complete"
                 GrowLabel2B.Text = YCounter.ToString & "% Complete"
                 GrowLabel2A.Refresh()
@@ -596,11 +596,11 @@ Public Class Form1
                 End If
             End If
 
-            If x < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                x += 1
-                GrowBar2.Width = x
-                YCounter = (x / z * 100)
+                BarWidth += 1
+                GrowBar2.Width = BarWidth
+                YCounter = (BarWidth / FullWidth * 100)
                 GrowLabel2A.Text = YCounter.ToString & "% Complete"
                 GrowLabel2B.Text = YCounter.ToString & "% Complete"
                 GrowLabel2A.Refresh()
@@ -639,11 +639,11 @@ Public Class Form1
                 End If
             End If
 
-            If x < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                x += 1
-                GrowBar2.Width = x
-                YCounter = (x / z * 100)
+                BarWidth += 1
+                GrowBar2.Width = BarWidth
+                YCounter = (BarWidth / FullWidth * 100)
                 GrowLabel2A.Text = YCounter.ToString & "% Complete"
                 GrowLabel2B.Text = YCounter.ToString & "% Complete"
                 GrowLabel2A.Refresh()
@@ -683,11 +683,11 @@ Public Class Form1
                 End If
             End If
 
-            If x < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                x += 1
-                GrowBar2.Width = x
-                YCounter = (x / z * 100)
+                BarWidth += 1
+                GrowBar2.Width = BarWidth
+                YCounter = (BarWidth / FullWidth * 100)
                 GrowLabel2A.Text = YCounter.ToString & "% Complete"
                 GrowLabel2B.Text = YCounter.ToString & "% Complete"
                 GrowLabel2A.Refresh()
@@ -726,11 +726,11 @@ Public Class Form1
                 End If
             End If
 
-            If x < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                x += 1
-                GrowBar2.Width = x
-                YCounter = (x / z * 100)
+                BarWidth += 1
+                GrowBar2.Width = BarWidth
+                YCounter = (BarWidth / FullWidth * 100)
                 GrowLabel2A.Text = YCounter.ToString & "% Complete"
                 GrowLabel2B.Text = YCounter.ToString & "% Complete"
                 GrowLabel2A.Refresh()
@@ -769,11 +769,11 @@ Public Class Form1
                 End If
             End If
 
-            If x < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                x += 1
-                GrowBar2.Width = x
-                YCounter = (x / z * 100)
+                BarWidth += 1
+                GrowBar2.Width = BarWidth
+                YCounter = (BarWidth / FullWidth * 100)
                 GrowLabel2A.Text = YCounter.ToString & "% Complete"
                 GrowLabel2B.Text = YCounter.ToString & "% Complete"
                 GrowLabel2A.Refresh()
@@ -812,11 +812,11 @@ Public Class Form1
                 End If
             End If
 
-            If x < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                x += 1
-                GrowBar2.Width = x
-                YCounter = (x / z * 100)
+                BarWidth += 1
+                GrowBar2.Width = BarWidth
+                YCounter = (BarWidth / FullWidth * 100)
                 GrowLabel2A.Text = YCounter.ToString & "% Complete"
                 GrowLabel2B.Text = YCounter.ToString & "% Complete"
                 GrowLabel2A.Refresh()
@@ -855,11 +855,11 @@ Public Class Form1
                 End If
             End If
 
-            If x < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                x += 1
-                GrowBar2.Width = x
-                YCounter = (x / z * 100)
+                BarWidth += 1
+                GrowBar2.Width = BarWidth
+                YCounter = (BarWidth / FullWidth * 100)
                 GrowLabel2A.Text = YCounter.ToString & "% Complete"
                 GrowLabel2B.Text = YCounter.ToString & "% Complete"
                 GrowLabel2A.Refresh()
@@ -898,11 +898,11 @@ Public Class Form1
                 End If
             End If
 
-            If x < Repeats Then
+            If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
-                x += 1
-                GrowBar2.Width = x
-                YCounter = (x / z * 100)
+                BarWidth += 1
+                GrowBar2.Width = BarWidth
+                YCounter = (BarWidth / FullWidth * 100)
                 GrowLabel2A.Text = YCounter.ToString & "% Complete"
                 GrowLabel2B.Text = YCounter.ToString & "% Complete"
                 GrowLabel2A.Refresh()
@@ -911,7 +911,7 @@ Public Class Form1
         End While
 
         'Set the GrowBar to a width of 498
-        GrowBar2.Width = z
+        GrowBar2.Width = FullWidth
         GrowLabel2A.Text = "100% Complete"
         GrowLabel2B.Text = "100% Complete"
         GrowLabel2A.Refresh()
@@ -1280,11 +1280,11 @@ Public Class Form1
         Dim YCounter As Integer = 0
         'It will take an x amount of cycles to delete all of the files, so the remaining width
         'of the progress bar is divided into one set for each course
-        Dim z As Integer = 448
+        Dim RemainingWidth As Integer = 448
         ' 448 / 9 is 49.78, which rounds to 50 on conversion to Integer. That equals the starting
         ' width, so the course 1 loop leaves the bar at 50, and each later course adds up to 50
         ' pixels.
-        Dim Repeats As Integer = z / MaxNumCourses
+        Dim Repeats As Integer = RemainingWidth / MaxNumCourses
         Dim CountHolder As Integer = Repeats
 
         ' Course 1: i is decremented before use, so names run from "Inv20201000.zip" to
@@ -1316,7 +1316,7 @@ Public Class Form1
                 BarWidth += 1
                 ' The percentage is taken of 448, not of the bar width. At BarWidth = 100 it
                 ' is 100 / 448 * 100 = 22.32, shown as 22.
-                YCounter = (BarWidth / z * 100)
+                YCounter = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
@@ -1361,7 +1361,7 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / z * 100)
+                YCounter = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
@@ -1403,7 +1403,7 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / z * 100)
+                YCounter = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
@@ -1445,7 +1445,7 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / z * 100)
+                YCounter = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
@@ -1487,7 +1487,7 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / z * 100)
+                YCounter = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
@@ -1529,7 +1529,7 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / z * 100)
+                YCounter = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
@@ -1571,7 +1571,7 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / z * 100)
+                YCounter = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
@@ -1613,7 +1613,7 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / z * 100)
+                YCounter = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
@@ -1656,7 +1656,7 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / z * 100)
+                YCounter = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
@@ -1698,7 +1698,7 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / z * 100)
+                YCounter = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
@@ -1740,7 +1740,7 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / z * 100)
+                YCounter = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
@@ -1782,7 +1782,7 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / z * 100)
+                YCounter = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
@@ -1824,7 +1824,7 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / z * 100)
+                YCounter = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
@@ -1866,7 +1866,7 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / z * 100)
+                YCounter = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
@@ -1908,7 +1908,7 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / z * 100)
+                YCounter = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
                 GrowLabel1A.Text = YCounter.ToString & "% Complete"
                 GrowLabel1B.Text = YCounter.ToString & "% Complete"
@@ -1935,7 +1935,7 @@ Public Class Form1
         Dim CommonDataLocation As String = CommonDataPath
         Dim Counter As Integer = 446
         Dim YCounter As Integer = 0
-        Dim z As Integer = 498
+        Dim FullWidth As Integer = 498
         Dim ConvertedNum As String = ""
         Dim FilePath As String = ""
 
@@ -1953,7 +1953,7 @@ Public Class Form1
 
         Counter = 453
         ' Fixed step: 453 / 498 * 100 = 90.96, shown as 91.
-        YCounter = (Counter / z * 100)
+        YCounter = (Counter / FullWidth * 100)
         GrowBar1.Width = Counter
         GrowLabel1A.Text = YCounter.ToString & "% Complete"
         GrowLabel1B.Text = YCounter.ToString & "% Complete"
@@ -2001,7 +2001,7 @@ Public Class Form1
 
         ' Fixed step: 460 / 498 * 100 = 92.37, shown as 92.
         Counter = 460
-        YCounter = (Counter / z * 100)
+        YCounter = (Counter / FullWidth * 100)
         GrowBar1.Width = Counter
         GrowLabel1A.Text = YCounter.ToString & "% Complete"
         GrowLabel1B.Text = YCounter.ToString & "% Complete"
@@ -2046,7 +2046,7 @@ Public Class Form1
         'These files are the last files found in the data file
         Counter = 467
         ' Fixed step: 467 / 498 * 100 = 93.78, shown as 94.
-        YCounter = (Counter / z * 100)
+        YCounter = (Counter / FullWidth * 100)
         GrowBar1.Width = Counter
         GrowLabel1A.Text = YCounter.ToString & "% Complete"
         GrowLabel1B.Text = YCounter.ToString & "% Complete"
@@ -2061,7 +2061,7 @@ Public Class Form1
 
         Counter = 475
         ' Fixed step: 475 / 498 * 100 = 95.38, shown as 95.
-        YCounter = (Counter / z * 100)
+        YCounter = (Counter / FullWidth * 100)
         GrowBar1.Width = Counter
         GrowLabel1A.Text = YCounter.ToString & "% Complete"
         GrowLabel1B.Text = YCounter.ToString & "% Complete"
@@ -2076,7 +2076,7 @@ Public Class Form1
 
         Counter = 481
         ' Fixed step: 481 / 498 * 100 = 96.59, shown as 97.
-        YCounter = (Counter / z * 100)
+        YCounter = (Counter / FullWidth * 100)
         GrowBar1.Width = Counter
         GrowLabel1A.Text = YCounter.ToString & "% Complete"
         GrowLabel1B.Text = YCounter.ToString & "% Complete"
@@ -2091,7 +2091,7 @@ Public Class Form1
 
         Counter = 488
         ' Fixed step: 488 / 498 * 100 = 97.99, shown as 98.
-        YCounter = (Counter / z * 100)
+        YCounter = (Counter / FullWidth * 100)
         GrowBar1.Width = Counter
         GrowLabel1A.Text = YCounter.ToString & "% Complete"
         GrowLabel1B.Text = YCounter.ToString & "% Complete"
@@ -2107,7 +2107,7 @@ Public Class Form1
         ' 498 fills the bar. The labels get the literal "100% Complete" rather than YCounter,
         ' though here both equal 100.
         Counter = 498
-        YCounter = (Counter / z * 100)
+        YCounter = (Counter / FullWidth * 100)
         GrowBar1.Width = Counter
         GrowLabel1A.Text = "100% Complete"
         GrowLabel1B.Text = "100% Complete"
