@@ -226,7 +226,7 @@ Public Class Form1
         Dim CommonDataLocation As String = CommonDataPath
         ' BarWidth starts at 1 to match the width set in Form1_Load.
         Dim BarWidth As Integer = 1
-        Dim YCounter As Integer = 0
+        Dim PercentComplete As Integer = 0
         ' 498 is the inner width of the 500-pixel GrowPanel2 after its one-pixel FixedSingle
         ' border on each side.
         Dim FullWidth As Integer = 498
@@ -292,9 +292,9 @@ Public Class Form1
                 GrowBar2.Width = BarWidth
                 ' The percentage is taken of 498 and rounded on conversion to Integer. At BarWidth = 55
                 ' it is 55 / 498 * 100 = 11.04, shown as 11.
-                YCounter = (BarWidth / FullWidth * 100)
-                GrowLabel2A.Text = YCounter.ToString & "% Complete"
-                GrowLabel2B.Text = YCounter.ToString & "% Complete"
+                PercentComplete = (BarWidth / FullWidth * 100)
+                GrowLabel2A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel2B.Text = PercentComplete.ToString & "% Complete"
                 ' The deletions run on the UI thread, so the form does not repaint until the click
                 ' handler returns. Refresh forces the labels to redraw after each step.
                 GrowLabel2A.Refresh()
@@ -342,9 +342,9 @@ Public Class Form1
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
                 GrowBar2.Width = BarWidth
-                YCounter = (BarWidth / FullWidth * 100)
-                GrowLabel2A.Text = YCounter.ToString & "% Complete"
-                GrowLabel2B.Text = YCounter.ToString & "% Complete"
+                PercentComplete = (BarWidth / FullWidth * 100)
+                GrowLabel2A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel2B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel2A.Refresh()
                 GrowLabel2B.Refresh()
             End If
@@ -385,9 +385,9 @@ Public Class Form1
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
                 GrowBar2.Width = BarWidth
-                YCounter = (BarWidth / FullWidth * 100)
-                GrowLabel2A.Text = YCounter.ToString & "% Complete"
-                GrowLabel2B.Text = YCounter.ToString & "% Complete"
+                PercentComplete = (BarWidth / FullWidth * 100)
+                GrowLabel2A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel2B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel2A.Refresh()
                 GrowLabel2B.Refresh()
             End If
@@ -428,9 +428,9 @@ Public Class Form1
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
                 GrowBar2.Width = BarWidth
-                YCounter = (BarWidth / FullWidth * 100)
-                GrowLabel2A.Text = YCounter.ToString & "% Complete"
-                GrowLabel2B.Text = YCounter.ToString & "% Complete"
+                PercentComplete = (BarWidth / FullWidth * 100)
+                GrowLabel2A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel2B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel2A.Refresh()
                 GrowLabel2B.Refresh()
             End If
@@ -471,9 +471,9 @@ Public Class Form1
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
                 GrowBar2.Width = BarWidth
-                YCounter = (BarWidth / FullWidth * 100)
-                GrowLabel2A.Text = YCounter.ToString & "% Complete"
-                GrowLabel2B.Text = YCounter.ToString & "% Complete"
+                PercentComplete = (BarWidth / FullWidth * 100)
+                GrowLabel2A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel2B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel2A.Refresh()
                 GrowLabel2B.Refresh()
             End If
@@ -514,9 +514,9 @@ Public Class Form1
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
                 GrowBar2.Width = BarWidth
-                YCounter = (BarWidth / FullWidth * 100)
-                GrowLabel2A.Text = YCounter.ToString & "% Complete"
-                GrowLabel2B.Text = YCounter.ToString & "% Complete"
+                PercentComplete = (BarWidth / FullWidth * 100)
+                GrowLabel2A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel2B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel2A.Refresh()
                 GrowLabel2B.Refresh()
             End If
@@ -557,9 +557,9 @@ Public Class Form1
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
                 GrowBar2.Width = BarWidth
-                YCounter = (BarWidth / FullWidth * 100)
-                GrowLabel2A.Text = YCounter.ToString & "% Complete"
-                GrowLabel2B.Text = YCounter.ToString & "% Complete"
+                PercentComplete = (BarWidth / FullWidth * 100)
+                GrowLabel2A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel2B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel2A.Refresh()
                 GrowLabel2B.Refresh()
             End If
@@ -600,9 +600,9 @@ Public Class Form1
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
                 GrowBar2.Width = BarWidth
-                YCounter = (BarWidth / FullWidth * 100)
-                GrowLabel2A.Text = YCounter.ToString & "% Complete"
-                GrowLabel2B.Text = YCounter.ToString & "% Complete"
+                PercentComplete = (BarWidth / FullWidth * 100)
+                GrowLabel2A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel2B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel2A.Refresh()
                 GrowLabel2B.Refresh()
             End If
@@ -643,9 +643,9 @@ Public Class Form1
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
                 GrowBar2.Width = BarWidth
-                YCounter = (BarWidth / FullWidth * 100)
-                GrowLabel2A.Text = YCounter.ToString & "% Complete"
-                GrowLabel2B.Text = YCounter.ToString & "% Complete"
+                PercentComplete = (BarWidth / FullWidth * 100)
+                GrowLabel2A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel2B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel2A.Refresh()
                 GrowLabel2B.Refresh()
             End If
@@ -687,9 +687,9 @@ Public Class Form1
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
                 GrowBar2.Width = BarWidth
-                YCounter = (BarWidth / FullWidth * 100)
-                GrowLabel2A.Text = YCounter.ToString & "% Complete"
-                GrowLabel2B.Text = YCounter.ToString & "% Complete"
+                PercentComplete = (BarWidth / FullWidth * 100)
+                GrowLabel2A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel2B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel2A.Refresh()
                 GrowLabel2B.Refresh()
             End If
@@ -730,9 +730,9 @@ Public Class Form1
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
                 GrowBar2.Width = BarWidth
-                YCounter = (BarWidth / FullWidth * 100)
-                GrowLabel2A.Text = YCounter.ToString & "% Complete"
-                GrowLabel2B.Text = YCounter.ToString & "% Complete"
+                PercentComplete = (BarWidth / FullWidth * 100)
+                GrowLabel2A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel2B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel2A.Refresh()
                 GrowLabel2B.Refresh()
             End If
@@ -773,9 +773,9 @@ Public Class Form1
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
                 GrowBar2.Width = BarWidth
-                YCounter = (BarWidth / FullWidth * 100)
-                GrowLabel2A.Text = YCounter.ToString & "% Complete"
-                GrowLabel2B.Text = YCounter.ToString & "% Complete"
+                PercentComplete = (BarWidth / FullWidth * 100)
+                GrowLabel2A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel2B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel2A.Refresh()
                 GrowLabel2B.Refresh()
             End If
@@ -816,9 +816,9 @@ Public Class Form1
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
                 GrowBar2.Width = BarWidth
-                YCounter = (BarWidth / FullWidth * 100)
-                GrowLabel2A.Text = YCounter.ToString & "% Complete"
-                GrowLabel2B.Text = YCounter.ToString & "% Complete"
+                PercentComplete = (BarWidth / FullWidth * 100)
+                GrowLabel2A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel2B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel2A.Refresh()
                 GrowLabel2B.Refresh()
             End If
@@ -859,9 +859,9 @@ Public Class Form1
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
                 GrowBar2.Width = BarWidth
-                YCounter = (BarWidth / FullWidth * 100)
-                GrowLabel2A.Text = YCounter.ToString & "% Complete"
-                GrowLabel2B.Text = YCounter.ToString & "% Complete"
+                PercentComplete = (BarWidth / FullWidth * 100)
+                GrowLabel2A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel2B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel2A.Refresh()
                 GrowLabel2B.Refresh()
             End If
@@ -902,9 +902,9 @@ Public Class Form1
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
                 GrowBar2.Width = BarWidth
-                YCounter = (BarWidth / FullWidth * 100)
-                GrowLabel2A.Text = YCounter.ToString & "% Complete"
-                GrowLabel2B.Text = YCounter.ToString & "% Complete"
+                PercentComplete = (BarWidth / FullWidth * 100)
+                GrowLabel2A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel2B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel2A.Refresh()
                 GrowLabel2B.Refresh()
             End If
@@ -1277,7 +1277,7 @@ Public Class Form1
         Dim CommonDataLocation As String = CommonDataPath
         'The start of the progress bar is at 50 since all of the WMV files are gone now
         Dim BarWidth As Integer = 50
-        Dim YCounter As Integer = 0
+        Dim PercentComplete As Integer = 0
         'It will take an x amount of cycles to delete all of the files, so the remaining width
         'of the progress bar is divided into one set for each course
         Dim RemainingWidth As Integer = 448
@@ -1316,10 +1316,10 @@ Public Class Form1
                 BarWidth += 1
                 ' The percentage is taken of 448, not of the bar width. At BarWidth = 100 it
                 ' is 100 / 448 * 100 = 22.32, shown as 22.
-                YCounter = (BarWidth / RemainingWidth * 100)
+                PercentComplete = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
-                GrowLabel1A.Text = YCounter.ToString & "% Complete"
-                GrowLabel1B.Text = YCounter.ToString & "% Complete"
+                GrowLabel1A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel1B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel1A.Refresh()
                 GrowLabel1B.Refresh()
             End If
@@ -1361,10 +1361,10 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / RemainingWidth * 100)
+                PercentComplete = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
-                GrowLabel1A.Text = YCounter.ToString & "% Complete"
-                GrowLabel1B.Text = YCounter.ToString & "% Complete"
+                GrowLabel1A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel1B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel1A.Refresh()
                 GrowLabel1B.Refresh()
             End If
@@ -1403,10 +1403,10 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / RemainingWidth * 100)
+                PercentComplete = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
-                GrowLabel1A.Text = YCounter.ToString & "% Complete"
-                GrowLabel1B.Text = YCounter.ToString & "% Complete"
+                GrowLabel1A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel1B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel1A.Refresh()
                 GrowLabel1B.Refresh()
             End If
@@ -1445,10 +1445,10 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / RemainingWidth * 100)
+                PercentComplete = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
-                GrowLabel1A.Text = YCounter.ToString & "% Complete"
-                GrowLabel1B.Text = YCounter.ToString & "% Complete"
+                GrowLabel1A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel1B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel1A.Refresh()
                 GrowLabel1B.Refresh()
             End If
@@ -1487,10 +1487,10 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / RemainingWidth * 100)
+                PercentComplete = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
-                GrowLabel1A.Text = YCounter.ToString & "% Complete"
-                GrowLabel1B.Text = YCounter.ToString & "% Complete"
+                GrowLabel1A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel1B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel1A.Refresh()
                 GrowLabel1B.Refresh()
             End If
@@ -1529,10 +1529,10 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / RemainingWidth * 100)
+                PercentComplete = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
-                GrowLabel1A.Text = YCounter.ToString & "% Complete"
-                GrowLabel1B.Text = YCounter.ToString & "% Complete"
+                GrowLabel1A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel1B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel1A.Refresh()
                 GrowLabel1B.Refresh()
             End If
@@ -1571,10 +1571,10 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / RemainingWidth * 100)
+                PercentComplete = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
-                GrowLabel1A.Text = YCounter.ToString & "% Complete"
-                GrowLabel1B.Text = YCounter.ToString & "% Complete"
+                GrowLabel1A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel1B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel1A.Refresh()
                 GrowLabel1B.Refresh()
             End If
@@ -1613,10 +1613,10 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / RemainingWidth * 100)
+                PercentComplete = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
-                GrowLabel1A.Text = YCounter.ToString & "% Complete"
-                GrowLabel1B.Text = YCounter.ToString & "% Complete"
+                GrowLabel1A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel1B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel1A.Refresh()
                 GrowLabel1B.Refresh()
             End If
@@ -1656,10 +1656,10 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / RemainingWidth * 100)
+                PercentComplete = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
-                GrowLabel1A.Text = YCounter.ToString & "% Complete"
-                GrowLabel1B.Text = YCounter.ToString & "% Complete"
+                GrowLabel1A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel1B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel1A.Refresh()
                 GrowLabel1B.Refresh()
             End If
@@ -1698,10 +1698,10 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / RemainingWidth * 100)
+                PercentComplete = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
-                GrowLabel1A.Text = YCounter.ToString & "% Complete"
-                GrowLabel1B.Text = YCounter.ToString & "% Complete"
+                GrowLabel1A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel1B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel1A.Refresh()
                 GrowLabel1B.Refresh()
             End If
@@ -1740,10 +1740,10 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / RemainingWidth * 100)
+                PercentComplete = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
-                GrowLabel1A.Text = YCounter.ToString & "% Complete"
-                GrowLabel1B.Text = YCounter.ToString & "% Complete"
+                GrowLabel1A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel1B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel1A.Refresh()
                 GrowLabel1B.Refresh()
             End If
@@ -1782,10 +1782,10 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / RemainingWidth * 100)
+                PercentComplete = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
-                GrowLabel1A.Text = YCounter.ToString & "% Complete"
-                GrowLabel1B.Text = YCounter.ToString & "% Complete"
+                GrowLabel1A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel1B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel1A.Refresh()
                 GrowLabel1B.Refresh()
             End If
@@ -1824,10 +1824,10 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / RemainingWidth * 100)
+                PercentComplete = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
-                GrowLabel1A.Text = YCounter.ToString & "% Complete"
-                GrowLabel1B.Text = YCounter.ToString & "% Complete"
+                GrowLabel1A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel1B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel1A.Refresh()
                 GrowLabel1B.Refresh()
             End If
@@ -1866,10 +1866,10 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / RemainingWidth * 100)
+                PercentComplete = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
-                GrowLabel1A.Text = YCounter.ToString & "% Complete"
-                GrowLabel1B.Text = YCounter.ToString & "% Complete"
+                GrowLabel1A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel1B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel1A.Refresh()
                 GrowLabel1B.Refresh()
             End If
@@ -1908,10 +1908,10 @@ Public Class Form1
             If BarWidth < Repeats Then
                 'Increase the size of the bar measuring the progress
                 BarWidth += 1
-                YCounter = (BarWidth / RemainingWidth * 100)
+                PercentComplete = (BarWidth / RemainingWidth * 100)
                 GrowBar1.Width = BarWidth
-                GrowLabel1A.Text = YCounter.ToString & "% Complete"
-                GrowLabel1B.Text = YCounter.ToString & "% Complete"
+                GrowLabel1A.Text = PercentComplete.ToString & "% Complete"
+                GrowLabel1B.Text = PercentComplete.ToString & "% Complete"
                 GrowLabel1A.Refresh()
                 GrowLabel1B.Refresh()
             End If
@@ -1934,7 +1934,7 @@ Public Class Form1
         Dim i As Integer = MaxNumCourses + 1
         Dim CommonDataLocation As String = CommonDataPath
         Dim Counter As Integer = 446
-        Dim YCounter As Integer = 0
+        Dim PercentComplete As Integer = 0
         Dim FullWidth As Integer = 498
         Dim ConvertedNum As String = ""
         Dim FilePath As String = ""
@@ -1953,10 +1953,10 @@ Public Class Form1
 
         Counter = 453
         ' Fixed step: 453 / 498 * 100 = 90.96, shown as 91.
-        YCounter = (Counter / FullWidth * 100)
+        PercentComplete = (Counter / FullWidth * 100)
         GrowBar1.Width = Counter
-        GrowLabel1A.Text = YCounter.ToString & "% Complete"
-        GrowLabel1B.Text = YCounter.ToString & "% Complete"
+        GrowLabel1A.Text = PercentComplete.ToString & "% Complete"
+        GrowLabel1B.Text = PercentComplete.ToString & "% Complete"
         GrowLabel1A.Refresh()
         GrowLabel1B.Refresh()
 
@@ -2001,10 +2001,10 @@ Public Class Form1
 
         ' Fixed step: 460 / 498 * 100 = 92.37, shown as 92.
         Counter = 460
-        YCounter = (Counter / FullWidth * 100)
+        PercentComplete = (Counter / FullWidth * 100)
         GrowBar1.Width = Counter
-        GrowLabel1A.Text = YCounter.ToString & "% Complete"
-        GrowLabel1B.Text = YCounter.ToString & "% Complete"
+        GrowLabel1A.Text = PercentComplete.ToString & "% Complete"
+        GrowLabel1B.Text = PercentComplete.ToString & "% Complete"
         GrowLabel1A.Refresh()
         GrowLabel1B.Refresh()
 
@@ -2046,10 +2046,10 @@ Public Class Form1
         'These files are the last files found in the data file
         Counter = 467
         ' Fixed step: 467 / 498 * 100 = 93.78, shown as 94.
-        YCounter = (Counter / FullWidth * 100)
+        PercentComplete = (Counter / FullWidth * 100)
         GrowBar1.Width = Counter
-        GrowLabel1A.Text = YCounter.ToString & "% Complete"
-        GrowLabel1B.Text = YCounter.ToString & "% Complete"
+        GrowLabel1A.Text = PercentComplete.ToString & "% Complete"
+        GrowLabel1B.Text = PercentComplete.ToString & "% Complete"
         GrowLabel1A.Refresh()
         GrowLabel1B.Refresh()
 
@@ -2061,10 +2061,10 @@ Public Class Form1
 
         Counter = 475
         ' Fixed step: 475 / 498 * 100 = 95.38, shown as 95.
-        YCounter = (Counter / FullWidth * 100)
+        PercentComplete = (Counter / FullWidth * 100)
         GrowBar1.Width = Counter
-        GrowLabel1A.Text = YCounter.ToString & "% Complete"
-        GrowLabel1B.Text = YCounter.ToString & "% Complete"
+        GrowLabel1A.Text = PercentComplete.ToString & "% Complete"
+        GrowLabel1B.Text = PercentComplete.ToString & "% Complete"
         GrowLabel1A.Refresh()
         GrowLabel1B.Refresh()
 
@@ -2076,10 +2076,10 @@ Public Class Form1
 
         Counter = 481
         ' Fixed step: 481 / 498 * 100 = 96.59, shown as 97.
-        YCounter = (Counter / FullWidth * 100)
+        PercentComplete = (Counter / FullWidth * 100)
         GrowBar1.Width = Counter
-        GrowLabel1A.Text = YCounter.ToString & "% Complete"
-        GrowLabel1B.Text = YCounter.ToString & "% Complete"
+        GrowLabel1A.Text = PercentComplete.ToString & "% Complete"
+        GrowLabel1B.Text = PercentComplete.ToString & "% Complete"
         GrowLabel1A.Refresh()
         GrowLabel1B.Refresh()
 
@@ -2091,10 +2091,10 @@ Public Class Form1
 
         Counter = 488
         ' Fixed step: 488 / 498 * 100 = 97.99, shown as 98.
-        YCounter = (Counter / FullWidth * 100)
+        PercentComplete = (Counter / FullWidth * 100)
         GrowBar1.Width = Counter
-        GrowLabel1A.Text = YCounter.ToString & "% Complete"
-        GrowLabel1B.Text = YCounter.ToString & "% Complete"
+        GrowLabel1A.Text = PercentComplete.ToString & "% Complete"
+        GrowLabel1B.Text = PercentComplete.ToString & "% Complete"
         GrowLabel1A.Refresh()
         GrowLabel1B.Refresh()
 
@@ -2104,10 +2104,10 @@ Public Class Form1
             System.IO.File.Delete(CommonDataLocation & MasterLessonNamesFile & ".ENCRYPTED")
         End If
 
-        ' 498 fills the bar. The labels get the literal "100% Complete" rather than YCounter,
+        ' 498 fills the bar. The labels get the literal "100% Complete" rather than PercentComplete,
         ' though here both equal 100.
         Counter = 498
-        YCounter = (Counter / FullWidth * 100)
+        PercentComplete = (Counter / FullWidth * 100)
         GrowBar1.Width = Counter
         GrowLabel1A.Text = "100% Complete"
         GrowLabel1B.Text = "100% Complete"
