@@ -1001,7 +1001,7 @@ Public Class Form1
 
         Dim OutputPath As String = ""
         Dim WorkingDrive As String = "C"
-        Dim UserSpecific As String
+        Dim AllUsersPath As String
         Dim CorrectedPath As String = ""
         Dim pos As Integer = 0
         Dim length As Integer
@@ -1012,8 +1012,8 @@ Public Class Form1
         'Set the initial value of the GetDataPath function to nothing
         GetDataPath = ""
 
-        'Set the UserSpecific variable to the all users application data folder
-        UserSpecific = My.Computer.FileSystem.SpecialDirectories.AllUsersApplicationData
+        'Set the AllUsersPath variable to the all users application data folder
+        AllUsersPath = My.Computer.FileSystem.SpecialDirectories.AllUsersApplicationData
 
         'We want to remove the "LessonUninstall"portion of the string.
         'So, the first thing we must do is to determine where the "LessonUninstall" 
@@ -1022,7 +1022,7 @@ Public Class Form1
         '"BRASARO Publishing" portion of the string.  Doing this will enable the string to
         'end up correctly.
 
-        'Determine the length of the string using the "UserSpecific"Variable
+        'Determine the length of the string using the "AllUsersPath"Variable
         CorrectedPath = ""
 
         ' Same rule as in GetSupportPath: the all-users path must contain "LessonUninstall", or
@@ -1032,17 +1032,17 @@ Public Class Form1
         ' After the cut and append, Remove(0, 1) drops only the drive letter, so
         ' "C:\ProgramData\..." becomes ":\ProgramData\...". Each probe below then puts its own
         ' letter in front.
-        length = UserSpecific.Length
+        length = AllUsersPath.Length
 
         'Set the string variable "FixedString" equal to "" so that it can be altered
         FixedString = ""
 
         'Find the word "LessonUninstall" in the string
-        pos = InStr(UserSpecific, "LessonUninstall")
+        pos = InStr(AllUsersPath, "LessonUninstall")
 
-        'Extract the portions of the UserSpecific string we want to use in the
+        'Extract the portions of the AllUsersPath string we want to use in the
         'string called CorrectedPath
-        CorrectedPath = UserSpecific.Remove((pos - 1), ((length - pos) + 1))
+        CorrectedPath = AllUsersPath.Remove((pos - 1), ((length - pos) + 1))
 
         'Add the "BRASARO Publishing" portion to the end of the CorrectedPath string.
         'Also add the "1.0.0.0" folder.
@@ -1111,7 +1111,7 @@ Public Class Form1
         Else
             ' The path's own first character is put back without a check, so the result stays on
             ' the drive (or root) of the all-users folder when no drive holds the probe file.
-            CorrectedPath = UserSpecific.Substring(0, 1) & FixedString
+            CorrectedPath = AllUsersPath.Substring(0, 1) & FixedString
         End If
 
 
