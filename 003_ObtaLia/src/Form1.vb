@@ -204,7 +204,7 @@ Public Class Form1
         ' Runs after whichever branch above returns, on every level of the recursion, until
         ' CourseCounter reaches NumberCourses.
         If CourseCounter < NumberCourses Then
-            DownlaodIntroductions()
+            DownloadIntroductions()
         End If
 
     End Sub
@@ -326,14 +326,14 @@ Public Class Form1
     ''' Found". A missing file counts as size 0 and returns False. Files of 20,000 bytes or more are
     ''' never read.
     ''' </summary>
-    Private Function FileRedirected(ByVal TheDownlaodFile As String) As Boolean
+    Private Function FileRedirected(ByVal TheDownloadFile As String) As Boolean
 
-        Dim Downlaoded As Boolean = False 'assumes the wrong file was downloaded.
+        Dim Redirected As Boolean = False 'assumes the right file was downloaded.
         Dim LineCounter As Integer = 0
         Dim TheFileSize As String = ""
 
-        If File.Exists(TheDownlaodFile) = True Then
-            TheFileSize = GetFileSize(TheDownlaodFile)
+        If File.Exists(TheDownloadFile) = True Then
+            TheFileSize = GetFileSize(TheDownloadFile)
         Else
             TheFileSize = 0
         End If
@@ -342,15 +342,15 @@ Public Class Form1
             ' LoadingComboBox is cleared before and after, so the next call starts with no stale
             ' lines.
             LoadingComboBox.Items.Clear()
-            If File.Exists(TheDownlaodFile) = True Then
-                LoadComboBox(LoadingComboBox, TheDownlaodFile)
+            If File.Exists(TheDownloadFile) = True Then
+                LoadComboBox(LoadingComboBox, TheDownloadFile)
                 LineCounter = LoadingComboBox.Items.Count
                 ' Scans from the last line back and stops at the first match.
                 Do While LineCounter <> 0 ' loading the combomboxes
                     LineCounter = LineCounter - 1
                     LoadingComboBox.SelectedIndex = LineCounter
                     If LoadingComboBox.Text.Contains("Page Not Found") Then
-                        Downlaoded = True ' if the page is not found, the file redirects to a page and file redirection will download a html page instead of the file.
+                        Redirected = True ' if the page is not found, the file redirects to a page and file redirection will download a html page instead of the file.
                         LineCounter = 0
                     End If
                 Loop
@@ -360,12 +360,12 @@ Public Class Form1
 
         End If
 
-        Return Downlaoded
+        Return Redirected
 
     End Function
 
 
-    Private Sub DownlaodIntroductions()
+    Private Sub DownloadIntroductions()
 
         Dim CoursePassword As String = ""
         Dim WidthOfProgressArea As Integer = ProgressPanel.Width - 2
