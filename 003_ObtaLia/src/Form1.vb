@@ -1064,7 +1064,7 @@ Public Class Form1
         Dim NewComboBoxText As String = NewComboBox.Text
         Dim PercentComplete As Double = 1.0
         Dim FileCopiedIsMissing As Boolean = False
-        Dim PercentComplete1 As Integer = 0
+        Dim RoundedPercent As Integer = 0
         Dim WidthOfProgressArea As Integer = ProgressPanel.Width - 2
         Dim MasterCount As Integer = MasterComboBox.Items.Count
 
@@ -1074,8 +1074,8 @@ Public Class Form1
 
             If MasterLesson <> 0 Then ' determines the percentage of completion
                 PercentComplete = (MasterLesson / MasterCount) * 100
-                PercentComplete1 = Math.Round(PercentComplete)
-                CompleteLabel.Text = PercentComplete1.ToString & "% Complete"
+                RoundedPercent = Math.Round(PercentComplete)
+                CompleteLabel.Text = RoundedPercent.ToString & "% Complete"
                 GrowBarPanel.Width = (PercentComplete * WidthOfProgressArea) / 100
                 DownloadingLabel.Text = "Installing: " & MasterComboBox.Text
             Else
@@ -1170,7 +1170,7 @@ Public Class Form1
 
         Dim NewComboBoxText As String = ""
         Dim PercentComplete As Double = 1.0
-        Dim PercentComplete1 As Integer = 0
+        Dim RoundedPercent As Integer = 0
         Dim WidthOfProgressArea As Integer = ProgressPanel.Width - 2
         Dim CourseCount As Integer = NumberCourses
 
@@ -1203,8 +1203,8 @@ Public Class Form1
             ' Shown before the count drops. With 9 courses, course 9 shows 0% and course 1 shows
             ' 89%, and DownloadComplete fills the bar afterward.
             PercentComplete = (1 - (CourseCount / NumberCourses)) * 100
-            PercentComplete1 = Math.Round(PercentComplete)
-            CompleteLabel.Text = PercentComplete1.ToString & "% Complete"
+            RoundedPercent = Math.Round(PercentComplete)
+            CompleteLabel.Text = RoundedPercent.ToString & "% Complete"
             GrowBarPanel.Width = ((PercentComplete * WidthOfProgressArea) / 100) + 1
             CourseCount = CourseCount - 1
 
@@ -1336,29 +1336,29 @@ Public Class Form1
                                            CADAbbreviated & "/Data/" & _
                                            TheFileName & ".ENCRYPTED"
         Dim destinationPath As String = DataPath & TheFileName & ".ENCRYPTED"
-        Dim destinationPath1 As String = DataPath & "Temp" & ".ENCRYPTED"
+        Dim tempPath As String = DataPath & "Temp" & ".ENCRYPTED"
 
         DownloadingLabel.Visible = True
         DownloadingLabel.Refresh()
 
-        If File.Exists(destinationPath1) Then File.Delete(destinationPath1)
+        If File.Exists(tempPath) Then File.Delete(tempPath)
 
         Try
             ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
             wc.Proxy = System.Net.WebRequest.DefaultWebProxy
-            wc.DownloadFile(sourceURL, destinationPath1)
+            wc.DownloadFile(sourceURL, tempPath)
             CompleteLabel.Text = "Download Complete"
 
         Catch wbex As System.Net.HttpListenerException
         Catch ex As Exception
         End Try
-        If File.Exists(destinationPath1) Then
-            If FileRedirected(destinationPath1) Then
-                File.Delete(destinationPath1)
+        If File.Exists(tempPath) Then
+            If FileRedirected(tempPath) Then
+                File.Delete(tempPath)
                 Exit Sub
             Else
                 If File.Exists(destinationPath) Then File.Delete(destinationPath)
-                My.Computer.FileSystem.RenameFile(destinationPath1, TheFileName & ".ENCRYPTED")
+                My.Computer.FileSystem.RenameFile(tempPath, TheFileName & ".ENCRYPTED")
             End If
         End If
 
@@ -1402,7 +1402,7 @@ Public Class Form1
         Dim WidthOfProgressArea As Integer = ProgressPanel.Width - 2
         Dim MasCount As Integer = MasterComboBox.Items.Count
         Dim MaxMasterCount As Integer = MasterComboBox.Items.Count
-        Dim PercentComplete1 As Integer = 0
+        Dim RoundedPercent As Integer = 0
 
         Do While MasCount <> 0 And MasterLesson < MasCount
 
@@ -1421,8 +1421,8 @@ Public Class Form1
 
                     If MasterLesson <> 0 Then
                         PercentComplete = MasterLesson / MaxMasterCount * 100
-                        PercentComplete1 = Math.Round(PercentComplete)
-                        CompleteLabel.Text = PercentComplete1.ToString & "% Complete"
+                        RoundedPercent = Math.Round(PercentComplete)
+                        CompleteLabel.Text = RoundedPercent.ToString & "% Complete"
                         CompleteLabel.Refresh()
                         GrowBarPanel.Width = (WidthOfProgressArea * PercentComplete) / 100
                         GrowBarPanel.Refresh()
@@ -1469,7 +1469,7 @@ Public Class Form1
 
         Dim PercentComplete As Double = 1.0
         Dim WidthOfProgressArea As Integer = ProgressPanel.Width - 2
-        Dim PercentComplete1 As Integer = 0
+        Dim RoundedPercent As Integer = 0
 
         Do While SuperMasterCount > 0
             SuperMasterComboBox.SelectedIndex = SuperMasterCount
@@ -1481,8 +1481,8 @@ Public Class Form1
             End If
             SuperMasterCount = SuperMasterCount - 1
             PercentComplete = ((MaxMasterCount - SuperMasterCount) * 100) / MaxMasterCount
-            PercentComplete1 = Math.Round(PercentComplete)
-            CompleteLabel.Text = PercentComplete1.ToString & "% Complete"
+            RoundedPercent = Math.Round(PercentComplete)
+            CompleteLabel.Text = RoundedPercent.ToString & "% Complete"
             GrowBarPanel.Width = ((PercentComplete * WidthOfProgressArea) / 100)
             GrowBarPanel.Refresh()
             CompleteLabel.Refresh()
