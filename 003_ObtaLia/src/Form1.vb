@@ -825,7 +825,7 @@ Public Class Form1
     ''' that file is absent.
     ''' </summary>
     Private Sub LoadComboBoxes()
-        Dim LastComboBoxItemsCount As Integer = 0
+        Dim LastItemIndex As Integer = 0
 
         If File.Exists(DataPath & "7342981.ENCRYPTED") Then  ' if this file is found in the common App Data folder, then it is not the trial version.
             LoadComboBox(CourseNameComboBox, DataPath & "7342981.ENCRYPTED")
@@ -851,8 +851,8 @@ Public Class Form1
                 MasterComboBox.SelectedIndex = 0
                 ' Drops the last line of the trial list. The same index is removed from ComboBox1
                 ' below.
-                LastComboBoxItemsCount = MasterComboBox.Items.Count - 1
-                MasterComboBox.Items.RemoveAt(LastComboBoxItemsCount)
+                LastItemIndex = MasterComboBox.Items.Count - 1
+                MasterComboBox.Items.RemoveAt(LastItemIndex)
             Else
                 FileDownloadNameLabel.Visible = True
                 FileDownloadNameLabel.Text = "MasterTrialAC file was not found!"
@@ -921,7 +921,7 @@ Public Class Form1
                     TabLabel1.Text = "Trial Course"
                     TabLabel1.Visible = True
                     TabLabel1.BackColor = Color.LawnGreen
-                    ComboBox1.Items.RemoveAt(LastComboBoxItemsCount)
+                    ComboBox1.Items.RemoveAt(LastItemIndex)
                 Else
                     FileDownloadNameLabel.Visible = True
                     FileDownloadNameLabel.Text = "MasterTrialAC file was not found!"
@@ -1166,9 +1166,9 @@ Public Class Form1
     ''' </summary>
     Private Sub CopyHTMLFromCD()
 
-        Dim CourseNameCount As Integer = SuperMasterComboBox.Items.Count - 1
+        Dim PageIndex As Integer = SuperMasterComboBox.Items.Count - 1
 
-        Dim NewComboBoxText As String = ""
+        Dim PageName As String = ""
         Dim PercentComplete As Double = 1.0
         Dim RoundedPercent As Integer = 0
         Dim WidthOfProgressArea As Integer = ProgressPanel.Width - 2
@@ -1177,17 +1177,17 @@ Public Class Form1
         GrowBarPanel.Width = 1
         CompleteLabel.Text = "0% Complete"
         ' places HTML course lessons into the rigth location if needed
-        Do While CourseNameCount > 0
-            SuperMasterComboBox.SelectedIndex = CourseNameCount
-            NewComboBoxText = SuperMasterComboBox.Text
-            If Not File.Exists(HTMLPath & NewComboBoxText & ".htm") Then
-                If File.Exists(CDDrive & "\Support\Control\HTML\" & NewComboBoxText & ".htm") Then
-                    File.Copy(CDDrive & "\Support\Control\HTML\" & NewComboBoxText & ".htm", _
-                                                    HTMLPath & NewComboBoxText & ".htm")
+        Do While PageIndex > 0
+            SuperMasterComboBox.SelectedIndex = PageIndex
+            PageName = SuperMasterComboBox.Text
+            If Not File.Exists(HTMLPath & PageName & ".htm") Then
+                If File.Exists(CDDrive & "\Support\Control\HTML\" & PageName & ".htm") Then
+                    File.Copy(CDDrive & "\Support\Control\HTML\" & PageName & ".htm", _
+                                                    HTMLPath & PageName & ".htm")
                 End If
             End If
 
-            CourseNameCount = CourseNameCount - 1
+            PageIndex = PageIndex - 1
 
         Loop
 
@@ -1463,24 +1463,24 @@ Public Class Form1
     Private Function HTMLFilesAreDownloaded() As Boolean
 
         Dim AreFilesDownloaded As Boolean = True
-        Dim SuperMasterCount As Integer = SuperMasterComboBox.Items.Count - 1
+        Dim PageIndex As Integer = SuperMasterComboBox.Items.Count - 1
         Dim MaxMasterCount As Integer = SuperMasterComboBox.Items.Count - 1
-        Dim NewComboBoxText As String = ""
+        Dim PageName As String = ""
 
         Dim PercentComplete As Double = 1.0
         Dim WidthOfProgressArea As Integer = ProgressPanel.Width - 2
         Dim RoundedPercent As Integer = 0
 
-        Do While SuperMasterCount > 0
-            SuperMasterComboBox.SelectedIndex = SuperMasterCount
-            NewComboBoxText = SuperMasterComboBox.Text
-            If Not File.Exists(HTMLPath & NewComboBoxText & ".htm") Then
+        Do While PageIndex > 0
+            SuperMasterComboBox.SelectedIndex = PageIndex
+            PageName = SuperMasterComboBox.Text
+            If Not File.Exists(HTMLPath & PageName & ".htm") Then
                 AreFilesDownloaded = False
                 ' The missing page stays selected for Timer5 to fetch.
                 Exit Do
             End If
-            SuperMasterCount = SuperMasterCount - 1
-            PercentComplete = ((MaxMasterCount - SuperMasterCount) * 100) / MaxMasterCount
+            PageIndex = PageIndex - 1
+            PercentComplete = ((MaxMasterCount - PageIndex) * 100) / MaxMasterCount
             RoundedPercent = Math.Round(PercentComplete)
             CompleteLabel.Text = RoundedPercent.ToString & "% Complete"
             GrowBarPanel.Width = ((PercentComplete * WidthOfProgressArea) / 100)
