@@ -1370,8 +1370,7 @@ Public Class Form1
     ''' </summary>
     Private Function GetFileSize(ByVal TheFilePath As String) As String
 
-        Dim finfo As New System.IO.FileInfo(TheFilePath)
-        Return finfo.Length
+        Return New System.IO.FileInfo(TheFilePath).Length
 
     End Function
 
