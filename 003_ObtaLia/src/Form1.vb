@@ -204,7 +204,7 @@ Public Class Form1
         ' Runs after whichever branch above returns, on every level of the recursion, until
         ' CourseCounter reaches NumberCourses.
         If CourseCounter < NumberCourses Then
-            DownlaodIntroductions()
+            DownloadIntroductions()
         End If
 
     End Sub
@@ -326,14 +326,14 @@ Public Class Form1
     ''' Found". A missing file counts as size 0 and returns False. Files of 20,000 bytes or more are
     ''' never read.
     ''' </summary>
-    Private Function FileRedirected(ByVal TheDownlaodFile As String) As Boolean
+    Private Function FileRedirected(ByVal TheDownloadFile As String) As Boolean
 
-        Dim Downlaoded As Boolean = False 'assumes the wrong file was downloaded.
+        Dim Redirected As Boolean = False 'assumes the right file was downloaded.
         Dim LineCounter As Integer = 0
         Dim TheFileSize As String = ""
 
-        If File.Exists(TheDownlaodFile) = True Then
-            TheFileSize = GetFileSize(TheDownlaodFile)
+        If File.Exists(TheDownloadFile) = True Then
+            TheFileSize = GetFileSize(TheDownloadFile)
         Else
             TheFileSize = 0
         End If
@@ -342,15 +342,15 @@ Public Class Form1
             ' LoadingComboBox is cleared before and after, so the next call starts with no stale
             ' lines.
             LoadingComboBox.Items.Clear()
-            If File.Exists(TheDownlaodFile) = True Then
-                LoadComboBox(LoadingComboBox, TheDownlaodFile)
+            If File.Exists(TheDownloadFile) = True Then
+                LoadComboBox(LoadingComboBox, TheDownloadFile)
                 LineCounter = LoadingComboBox.Items.Count
                 ' Scans from the last line back and stops at the first match.
                 Do While LineCounter <> 0 ' loading the combomboxes
                     LineCounter = LineCounter - 1
                     LoadingComboBox.SelectedIndex = LineCounter
                     If LoadingComboBox.Text.Contains("Page Not Found") Then
-                        Downlaoded = True ' if the page is not found, the file redirects to a page and file redirection will download a html page instead of the file.
+                        Redirected = True ' if the page is not found, the file redirects to a page and file redirection will download a html page instead of the file.
                         LineCounter = 0
                     End If
                 Loop
@@ -360,12 +360,12 @@ Public Class Form1
 
         End If
 
-        Return Downlaoded
+        Return Redirected
 
     End Function
 
 
-    Private Sub DownlaodIntroductions()
+    Private Sub DownloadIntroductions()
 
         Dim CoursePassword As String = ""
         Dim WidthOfProgressArea As Integer = ProgressPanel.Width - 2
@@ -825,7 +825,7 @@ Public Class Form1
     ''' that file is absent.
     ''' </summary>
     Private Sub LoadComboBoxes()
-        Dim LastComboBoxItemsCount As Integer = 0
+        Dim LastItemIndex As Integer = 0
 
         If File.Exists(DataPath & "7342981.ENCRYPTED") Then  ' if this file is found in the common App Data folder, then it is not the trial version.
             LoadComboBox(CourseNameComboBox, DataPath & "7342981.ENCRYPTED")
@@ -851,8 +851,8 @@ Public Class Form1
                 MasterComboBox.SelectedIndex = 0
                 ' Drops the last line of the trial list. The same index is removed from ComboBox1
                 ' below.
-                LastComboBoxItemsCount = MasterComboBox.Items.Count - 1
-                MasterComboBox.Items.RemoveAt(LastComboBoxItemsCount)
+                LastItemIndex = MasterComboBox.Items.Count - 1
+                MasterComboBox.Items.RemoveAt(LastItemIndex)
             Else
                 FileDownloadNameLabel.Visible = True
                 FileDownloadNameLabel.Text = "MasterTrialAC file was not found!"
@@ -921,7 +921,7 @@ Public Class Form1
                     TabLabel1.Text = "Trial Course"
                     TabLabel1.Visible = True
                     TabLabel1.BackColor = Color.LawnGreen
-                    ComboBox1.Items.RemoveAt(LastComboBoxItemsCount)
+                    ComboBox1.Items.RemoveAt(LastItemIndex)
                 Else
                     FileDownloadNameLabel.Visible = True
                     FileDownloadNameLabel.Text = "MasterTrialAC file was not found!"
@@ -1064,7 +1064,7 @@ Public Class Form1
         Dim NewComboBoxText As String = NewComboBox.Text
         Dim PercentComplete As Double = 1.0
         Dim FileCopiedIsMissing As Boolean = False
-        Dim PercentComplete1 As Integer = 0
+        Dim RoundedPercent As Integer = 0
         Dim WidthOfProgressArea As Integer = ProgressPanel.Width - 2
         Dim MasterCount As Integer = MasterComboBox.Items.Count
 
@@ -1074,8 +1074,8 @@ Public Class Form1
 
             If MasterLesson <> 0 Then ' determines the percentage of completion
                 PercentComplete = (MasterLesson / MasterCount) * 100
-                PercentComplete1 = Math.Round(PercentComplete)
-                CompleteLabel.Text = PercentComplete1.ToString & "% Complete"
+                RoundedPercent = Math.Round(PercentComplete)
+                CompleteLabel.Text = RoundedPercent.ToString & "% Complete"
                 GrowBarPanel.Width = (PercentComplete * WidthOfProgressArea) / 100
                 DownloadingLabel.Text = "Installing: " & MasterComboBox.Text
             Else
@@ -1166,28 +1166,28 @@ Public Class Form1
     ''' </summary>
     Private Sub CopyHTMLFromCD()
 
-        Dim CourseNameCount As Integer = SuperMasterComboBox.Items.Count - 1
+        Dim PageIndex As Integer = SuperMasterComboBox.Items.Count - 1
 
-        Dim NewComboBoxText As String = ""
+        Dim PageName As String = ""
         Dim PercentComplete As Double = 1.0
-        Dim PercentComplete1 As Integer = 0
+        Dim RoundedPercent As Integer = 0
         Dim WidthOfProgressArea As Integer = ProgressPanel.Width - 2
         Dim CourseCount As Integer = NumberCourses
 
         GrowBarPanel.Width = 1
         CompleteLabel.Text = "0% Complete"
         ' places HTML course lessons into the rigth location if needed
-        Do While CourseNameCount > 0
-            SuperMasterComboBox.SelectedIndex = CourseNameCount
-            NewComboBoxText = SuperMasterComboBox.Text
-            If Not File.Exists(HTMLPath & NewComboBoxText & ".htm") Then
-                If File.Exists(CDDrive & "\Support\Control\HTML\" & NewComboBoxText & ".htm") Then
-                    File.Copy(CDDrive & "\Support\Control\HTML\" & NewComboBoxText & ".htm", _
-                                                    HTMLPath & NewComboBoxText & ".htm")
+        Do While PageIndex > 0
+            SuperMasterComboBox.SelectedIndex = PageIndex
+            PageName = SuperMasterComboBox.Text
+            If Not File.Exists(HTMLPath & PageName & ".htm") Then
+                If File.Exists(CDDrive & "\Support\Control\HTML\" & PageName & ".htm") Then
+                    File.Copy(CDDrive & "\Support\Control\HTML\" & PageName & ".htm", _
+                                                    HTMLPath & PageName & ".htm")
                 End If
             End If
 
-            CourseNameCount = CourseNameCount - 1
+            PageIndex = PageIndex - 1
 
         Loop
 
@@ -1203,8 +1203,8 @@ Public Class Form1
             ' Shown before the count drops. With 9 courses, course 9 shows 0% and course 1 shows
             ' 89%, and DownloadComplete fills the bar afterward.
             PercentComplete = (1 - (CourseCount / NumberCourses)) * 100
-            PercentComplete1 = Math.Round(PercentComplete)
-            CompleteLabel.Text = PercentComplete1.ToString & "% Complete"
+            RoundedPercent = Math.Round(PercentComplete)
+            CompleteLabel.Text = RoundedPercent.ToString & "% Complete"
             GrowBarPanel.Width = ((PercentComplete * WidthOfProgressArea) / 100) + 1
             CourseCount = CourseCount - 1
 
@@ -1336,29 +1336,29 @@ Public Class Form1
                                            CADAbbreviated & "/Data/" & _
                                            TheFileName & ".ENCRYPTED"
         Dim destinationPath As String = DataPath & TheFileName & ".ENCRYPTED"
-        Dim destinationPath1 As String = DataPath & "Temp" & ".ENCRYPTED"
+        Dim tempPath As String = DataPath & "Temp" & ".ENCRYPTED"
 
         DownloadingLabel.Visible = True
         DownloadingLabel.Refresh()
 
-        If File.Exists(destinationPath1) Then File.Delete(destinationPath1)
+        If File.Exists(tempPath) Then File.Delete(tempPath)
 
         Try
             ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
             wc.Proxy = System.Net.WebRequest.DefaultWebProxy
-            wc.DownloadFile(sourceURL, destinationPath1)
+            wc.DownloadFile(sourceURL, tempPath)
             CompleteLabel.Text = "Download Complete"
 
         Catch wbex As System.Net.HttpListenerException
         Catch ex As Exception
         End Try
-        If File.Exists(destinationPath1) Then
-            If FileRedirected(destinationPath1) Then
-                File.Delete(destinationPath1)
+        If File.Exists(tempPath) Then
+            If FileRedirected(tempPath) Then
+                File.Delete(tempPath)
                 Exit Sub
             Else
                 If File.Exists(destinationPath) Then File.Delete(destinationPath)
-                My.Computer.FileSystem.RenameFile(destinationPath1, TheFileName & ".ENCRYPTED")
+                My.Computer.FileSystem.RenameFile(tempPath, TheFileName & ".ENCRYPTED")
             End If
         End If
 
@@ -1370,8 +1370,7 @@ Public Class Form1
     ''' </summary>
     Private Function GetFileSize(ByVal TheFilePath As String) As String
 
-        Dim finfo As New System.IO.FileInfo(TheFilePath)
-        Return finfo.Length
+        Return New System.IO.FileInfo(TheFilePath).Length
 
     End Function
 
@@ -1402,7 +1401,7 @@ Public Class Form1
         Dim WidthOfProgressArea As Integer = ProgressPanel.Width - 2
         Dim MasCount As Integer = MasterComboBox.Items.Count
         Dim MaxMasterCount As Integer = MasterComboBox.Items.Count
-        Dim PercentComplete1 As Integer = 0
+        Dim RoundedPercent As Integer = 0
 
         Do While MasCount <> 0 And MasterLesson < MasCount
 
@@ -1421,8 +1420,8 @@ Public Class Form1
 
                     If MasterLesson <> 0 Then
                         PercentComplete = MasterLesson / MaxMasterCount * 100
-                        PercentComplete1 = Math.Round(PercentComplete)
-                        CompleteLabel.Text = PercentComplete1.ToString & "% Complete"
+                        RoundedPercent = Math.Round(PercentComplete)
+                        CompleteLabel.Text = RoundedPercent.ToString & "% Complete"
                         CompleteLabel.Refresh()
                         GrowBarPanel.Width = (WidthOfProgressArea * PercentComplete) / 100
                         GrowBarPanel.Refresh()
@@ -1463,26 +1462,26 @@ Public Class Form1
     Private Function HTMLFilesAreDownloaded() As Boolean
 
         Dim AreFilesDownloaded As Boolean = True
-        Dim SuperMasterCount As Integer = SuperMasterComboBox.Items.Count - 1
+        Dim PageIndex As Integer = SuperMasterComboBox.Items.Count - 1
         Dim MaxMasterCount As Integer = SuperMasterComboBox.Items.Count - 1
-        Dim NewComboBoxText As String = ""
+        Dim PageName As String = ""
 
         Dim PercentComplete As Double = 1.0
         Dim WidthOfProgressArea As Integer = ProgressPanel.Width - 2
-        Dim PercentComplete1 As Integer = 0
+        Dim RoundedPercent As Integer = 0
 
-        Do While SuperMasterCount > 0
-            SuperMasterComboBox.SelectedIndex = SuperMasterCount
-            NewComboBoxText = SuperMasterComboBox.Text
-            If Not File.Exists(HTMLPath & NewComboBoxText & ".htm") Then
+        Do While PageIndex > 0
+            SuperMasterComboBox.SelectedIndex = PageIndex
+            PageName = SuperMasterComboBox.Text
+            If Not File.Exists(HTMLPath & PageName & ".htm") Then
                 AreFilesDownloaded = False
                 ' The missing page stays selected for Timer5 to fetch.
                 Exit Do
             End If
-            SuperMasterCount = SuperMasterCount - 1
-            PercentComplete = ((MaxMasterCount - SuperMasterCount) * 100) / MaxMasterCount
-            PercentComplete1 = Math.Round(PercentComplete)
-            CompleteLabel.Text = PercentComplete1.ToString & "% Complete"
+            PageIndex = PageIndex - 1
+            PercentComplete = ((MaxMasterCount - PageIndex) * 100) / MaxMasterCount
+            RoundedPercent = Math.Round(PercentComplete)
+            CompleteLabel.Text = RoundedPercent.ToString & "% Complete"
             GrowBarPanel.Width = ((PercentComplete * WidthOfProgressArea) / 100)
             GrowBarPanel.Refresh()
             CompleteLabel.Refresh()
