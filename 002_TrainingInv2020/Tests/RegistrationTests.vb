@@ -60,7 +60,7 @@ Public Class RegistrationTests
         Directory.CreateDirectory(Path.Combine(commonPath, "Support", "Data"))
         host.SetField("AppPath", appPath)
         host.SetField("CommonAppPath", commonPath)
-        host.Call("CalculatedlobalVariables")
+        host.Call("CalculateGlobalVariables")
     End Sub
 
     Private Shared Function Bytes(ParamArray lines() As String) As Byte()

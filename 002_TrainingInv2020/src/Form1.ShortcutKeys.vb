@@ -373,7 +373,7 @@ Partial Public Class Form1
             AppPath = GetAppPath()
             CommonAppPath = GetCommonAppPath()
             CopyCommonAppFiles()
-            CalculatedlobalVariables()
+            CalculateGlobalVariables()
             DeleteWMVFiles()
             CheckForUpdatesView()
             ' The combo boxes are filled before SetShortCutKeys because it reads their Text. In

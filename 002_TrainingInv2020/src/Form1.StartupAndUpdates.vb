@@ -332,7 +332,7 @@ Partial Public Class Form1
     ''' Any CADSoftware value other than "Inventor", including an empty one, maps to "SW".
     ''' DownloadFile builds its URL from this abbreviation, so it must be set before any download.
     ''' </summary>
-    Private Sub CalculatedlobalVariables()
+    Private Sub CalculateGlobalVariables()
         If CADSoftware = "Inventor" Then
             CADSoftwareAbbreviation = "Inv"
         Else
@@ -491,14 +491,14 @@ Partial Public Class Form1
     ''' case-sensitive. A missing or empty file returns False. LoadingComboBox only serves as
     ''' scratch space and is left empty either way.
     ''' </summary>
-    Private Function FileRedirected(TheDownlaodFile As String) As Boolean
+    Private Function FileRedirected(TheDownloadFile As String) As Boolean
         Dim NotFound As Boolean
         Dim FileCounter As Integer
         NotFound = False
         FileCounter = 0
         LoadingComboBox.Items.Clear()
-        If System.IO.File.Exists(TheDownlaodFile) Then
-            LoadComboBox(LoadingComboBox, TheDownlaodFile)
+        If System.IO.File.Exists(TheDownloadFile) Then
+            LoadComboBox(LoadingComboBox, TheDownloadFile)
             FileCounter = LoadingComboBox.Items.Count
             ' Scans from the last item to the first. Setting FileCounter to 0 on a match ends the
             ' loop early.
