@@ -188,7 +188,7 @@ Partial Public Class Form1
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim DeleteMsg As String = "Only one instance of the Lesson Player" + vbCrLf + "can be open." + vbCrLf + " " + vbCrLf + "Click the course icon in the task bar" + vbCrLf + "on the bottom of your monitor" + vbCrLf + "screen to open the course."
+        Dim DuplicateProgramRunning As String = "Only one instance of the Lesson Player" + vbCrLf + "can be open." + vbCrLf + " " + vbCrLf + "Click the course icon in the task bar" + vbCrLf + "on the bottom of your monitor" + vbCrLf + "screen to open the course."
         PurchaseButtonPanel.Visible = False
         RegisterButtonPanel.Visible = False
         ComputerName = System.Net.Dns.GetHostName()
@@ -201,7 +201,7 @@ Partial Public Class Form1
         'Check to see if two or more of the same program is running
         '==============================================================
         If Process.GetProcessesByName(TheAppPathFolder).Length > 1 Then
-            System.Windows.Forms.MessageBox.Show(DeleteMsg, "The course is already open.")
+            System.Windows.Forms.MessageBox.Show(DuplicateProgramRunning, "The course is already open.")
             ' The window is still shown after Application.Exit, but StartTheCourse is skipped, so
             ' the second copy never starts a course.
             Application.Exit()
@@ -251,8 +251,8 @@ Partial Public Class Form1
         If m.Msg = WM_HOTKEY Then
             ' WParam carries the id the hot key was registered with. Ids 100 to 500 must stay in
             ' step with the ids released in FormClosing.
-            Dim thekey As String = m.WParam.ToString
-            Select Case thekey
+            Dim HotKeyId As String = m.WParam.ToString
+            Select Case HotKeyId
                 Case "100" 'Play pause the lesson
                     Call PlayButtonWasClicked()
                 Case "200" 'Step the lesson forward

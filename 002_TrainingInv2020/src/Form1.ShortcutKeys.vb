@@ -304,12 +304,12 @@ Partial Public Class Form1
     Handles PlayShortCutComboBox.SelectionChangeCommitted
         ' The selected string is read before the list changes, because RemoveAt(0) shifts the
         ' items and can move or clear the selection.
-        Dim st As String = CStr(PlayShortCutComboBox.SelectedItem)
+        Dim NewKey As String = CStr(PlayShortCutComboBox.SelectedItem)
         ' Item 0 is the slot for the current choice. The old entry there is dropped and the new
         ' letter takes its place, while the letter also stays at its usual position further down.
         ' This needs at least one item, which a committed selection guarantees.
         PlayShortCutComboBox.Items.RemoveAt(0)
-        PlayShortCutComboBox.Items.Insert(0, st)
+        PlayShortCutComboBox.Items.Insert(0, NewKey)
         ' The file is written after the new letter is already in slot 0.
         SaveComboBox(PlayShortCutComboBox, AppPath & "\Support\Control\PlayShortcut.txt")
         ' SetShortCutKeys reads Text, so the selection moves to slot 0 first. Otherwise Text could
@@ -323,36 +323,36 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub NextShortCutComboBox_SelectionChangeCommitted(sender As Object, e As EventArgs) _
     Handles NextShortCutComboBox.SelectionChangeCommitted
-        Dim st As String = CStr(NextShortCutComboBox.SelectedItem)
+        Dim NewKey As String = CStr(NextShortCutComboBox.SelectedItem)
         NextShortCutComboBox.Items.RemoveAt(0)
-        NextShortCutComboBox.Items.Insert(0, st)
+        NextShortCutComboBox.Items.Insert(0, NewKey)
         SaveComboBox(NextShortCutComboBox, AppPath & "\Support\Control\NextShortcut.txt")
         NextShortCutComboBox.SelectedIndex = 0
         SetShortCutKeys()
     End Sub
     Private Sub BackShortCutComboBox_SelectionChangeCommitted(sender As Object, e As EventArgs) _
     Handles BackShortCutComboBox.SelectionChangeCommitted
-        Dim st As String = CStr(BackShortCutComboBox.SelectedItem)
+        Dim NewKey As String = CStr(BackShortCutComboBox.SelectedItem)
         BackShortCutComboBox.Items.RemoveAt(0)
-        BackShortCutComboBox.Items.Insert(0, st)
+        BackShortCutComboBox.Items.Insert(0, NewKey)
         SaveComboBox(BackShortCutComboBox, AppPath & "\Support\Control\BackShortcut.txt")
         BackShortCutComboBox.SelectedIndex = 0
         SetShortCutKeys()
     End Sub
     Private Sub StepBackShortCutComboBox_SelectionChangeCommitted(sender As Object, e As EventArgs) _
     Handles StepBackShortCutComboBox.SelectionChangeCommitted
-        Dim st As String = CStr(StepBackShortCutComboBox.SelectedItem)
+        Dim NewKey As String = CStr(StepBackShortCutComboBox.SelectedItem)
         StepBackShortCutComboBox.Items.RemoveAt(0)
-        StepBackShortCutComboBox.Items.Insert(0, st)
+        StepBackShortCutComboBox.Items.Insert(0, NewKey)
         SaveComboBox(StepBackShortCutComboBox, AppPath & "\Support\Control\StepBackShortcut.txt")
         StepBackShortCutComboBox.SelectedIndex = 0
         SetShortCutKeys()
     End Sub
     Private Sub StepForwardShortCutComboBox_SelectionChangeCommitted(sender As Object, e As EventArgs) _
     Handles StepForwardShortCutComboBox.SelectionChangeCommitted
-        Dim st As String = CStr(StepForwardShortCutComboBox.SelectedItem)
+        Dim NewKey As String = CStr(StepForwardShortCutComboBox.SelectedItem)
         StepForwardShortCutComboBox.Items.RemoveAt(0)
-        StepForwardShortCutComboBox.Items.Insert(0, st)
+        StepForwardShortCutComboBox.Items.Insert(0, NewKey)
         SaveComboBox(StepForwardShortCutComboBox, AppPath & "\Support\Control\StepForwardShortcut.txt")
         StepForwardShortCutComboBox.SelectedIndex = 0
         SetShortCutKeys()

@@ -217,7 +217,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub ScaleTheText()
         Dim ScreenGraphics As Graphics
-        Dim x As String
+        Dim ScreenDpi As String
         Dim factor As Double
         Dim ScaleFont As Font
         Dim Lesson1Font As Font
@@ -233,10 +233,10 @@ Partial Public Class Form1
         Dim LabelFont As Font
         Dim LabelSize As Integer
         ScreenGraphics = Graphics.FromHwnd(Me.Handle)
-        x = ScreenGraphics.DpiX.ToString()
-        ' DpiX is compared as text, and "96" / x relies on VB converting both strings to Double.
-        If x <> "96" And StartTheCourseClicked <> 1 Then 'Does the screen use a scaling other than 96 DPI?
-            factor = "96" / x
+        ScreenDpi = ScreenGraphics.DpiX.ToString()
+        ' DpiX is compared as text, and "96" / ScreenDpi relies on VB converting both strings to Double.
+        If ScreenDpi <> "96" And StartTheCourseClicked <> 1 Then 'Does the screen use a scaling other than 96 DPI?
+            factor = "96" / ScreenDpi
             ' LessonNameText2, SpeedText and VolumeText take LessonNameText1's font name, size and
             ' style, so their own fonts are replaced rather than scaled.
             ScaleFont = LessonNameText1.Font
