@@ -220,7 +220,6 @@ Partial Public Class Form1
         Dim ScreenDpi As String
         Dim factor As Double
         Dim ScaleFont As Font
-        Dim Lesson1Font As Font
         Dim NewSize As Integer
         Dim NowPlayingFont As Font
         Dim NowPlayingSize As Integer
@@ -240,8 +239,7 @@ Partial Public Class Form1
             ' LessonNameText2, SpeedText and VolumeText take LessonNameText1's font name, size and
             ' style, so their own fonts are replaced rather than scaled.
             ScaleFont = LessonNameText1.Font
-            Lesson1Font = LessonNameText1.Font
-            NewSize = Lesson1Font.Size * factor
+            NewSize = ScaleFont.Size * factor
             LessonNameText1.Font = New Font(ScaleFont.Name, NewSize, ScaleFont.Style)
             LessonNameText2.Font = New Font(ScaleFont.Name, NewSize, ScaleFont.Style)
             SpeedText.Font = New Font(ScaleFont.Name, NewSize, ScaleFont.Style)
