@@ -27,276 +27,276 @@ Partial Public Class Form1
         ' Text that is empty, or is not one of the letters A to Z, matches no branch, and that
         ' action gets no hotkey on this pass.
         If PlayKey = "A" Then
-            RegisterHotKey(Handle, 100, 1, Keys.A)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.A)
         ElseIf PlayKey = "B" Then
-            RegisterHotKey(Handle, 100, 1, Keys.B)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.B)
         ElseIf PlayKey = "C" Then
-            RegisterHotKey(Handle, 100, 1, Keys.C)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.C)
         ElseIf PlayKey = "D" Then
-            RegisterHotKey(Handle, 100, 1, Keys.D)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.D)
         ElseIf PlayKey = "E" Then
-            RegisterHotKey(Handle, 100, 1, Keys.E)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.E)
         ElseIf PlayKey = "F" Then
-            RegisterHotKey(Handle, 100, 1, Keys.F)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.F)
         ElseIf PlayKey = "G" Then
-            RegisterHotKey(Handle, 100, 1, Keys.G)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.G)
         ElseIf PlayKey = "H" Then
-            RegisterHotKey(Handle, 100, 1, Keys.H)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.H)
         ElseIf PlayKey = "I" Then
-            RegisterHotKey(Handle, 100, 1, Keys.I)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.I)
         ElseIf PlayKey = "J" Then
-            RegisterHotKey(Handle, 100, 1, Keys.J)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.J)
         ElseIf PlayKey = "K" Then
-            RegisterHotKey(Handle, 100, 1, Keys.K)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.K)
         ElseIf PlayKey = "L" Then
-            RegisterHotKey(Handle, 100, 1, Keys.L)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.L)
         ElseIf PlayKey = "M" Then
-            RegisterHotKey(Handle, 100, 1, Keys.M)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.M)
         ElseIf PlayKey = "N" Then
-            RegisterHotKey(Handle, 100, 1, Keys.N)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.N)
         ElseIf PlayKey = "O" Then
-            RegisterHotKey(Handle, 100, 1, Keys.O)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.O)
         ElseIf PlayKey = "P" Then
-            RegisterHotKey(Handle, 100, 1, Keys.P)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.P)
         ElseIf PlayKey = "Q" Then
-            RegisterHotKey(Handle, 100, 1, Keys.Q)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.Q)
         ElseIf PlayKey = "R" Then
-            RegisterHotKey(Handle, 100, 1, Keys.R)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.R)
         ElseIf PlayKey = "S" Then
-            RegisterHotKey(Handle, 100, 1, Keys.S)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.S)
         ElseIf PlayKey = "T" Then
-            RegisterHotKey(Handle, 100, 1, Keys.T)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.T)
         ElseIf PlayKey = "U" Then
-            RegisterHotKey(Handle, 100, 1, Keys.U)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.U)
         ElseIf PlayKey = "V" Then
-            RegisterHotKey(Handle, 100, 1, Keys.V)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.V)
         ElseIf PlayKey = "W" Then
-            RegisterHotKey(Handle, 100, 1, Keys.W)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.W)
         ElseIf PlayKey = "X" Then
-            RegisterHotKey(Handle, 100, 1, Keys.X)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.X)
         ElseIf PlayKey = "Y" Then
-            RegisterHotKey(Handle, 100, 1, Keys.Y)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.Y)
         ElseIf PlayKey = "Z" Then
-            RegisterHotKey(Handle, 100, 1, Keys.Z)
+            RegisterHotKey(Handle, 100, MOD_ALT, Keys.Z)
         End If
 
 
         ' The id, not the letter, tells the WM_HOTKEY receiver which action was pressed, so each
         ' block keeps its own fixed id.
         If NextKey = "A" Then
-            RegisterHotKey(Handle, 200, 1, Keys.A)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.A)
         ElseIf NextKey = "B" Then
-            RegisterHotKey(Handle, 200, 1, Keys.B)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.B)
         ElseIf NextKey = "C" Then
-            RegisterHotKey(Handle, 200, 1, Keys.C)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.C)
         ElseIf NextKey = "D" Then
-            RegisterHotKey(Handle, 200, 1, Keys.D)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.D)
         ElseIf NextKey = "E" Then
-            RegisterHotKey(Handle, 200, 1, Keys.E)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.E)
         ElseIf NextKey = "F" Then
-            RegisterHotKey(Handle, 200, 1, Keys.F)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.F)
         ElseIf NextKey = "G" Then
-            RegisterHotKey(Handle, 200, 1, Keys.G)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.G)
         ElseIf NextKey = "H" Then
-            RegisterHotKey(Handle, 200, 1, Keys.H)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.H)
         ElseIf NextKey = "I" Then
-            RegisterHotKey(Handle, 200, 1, Keys.I)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.I)
         ElseIf NextKey = "J" Then
-            RegisterHotKey(Handle, 200, 1, Keys.J)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.J)
         ElseIf NextKey = "K" Then
-            RegisterHotKey(Handle, 200, 1, Keys.K)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.K)
         ElseIf NextKey = "L" Then
-            RegisterHotKey(Handle, 200, 1, Keys.L)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.L)
         ElseIf NextKey = "M" Then
-            RegisterHotKey(Handle, 200, 1, Keys.M)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.M)
         ElseIf NextKey = "N" Then
-            RegisterHotKey(Handle, 200, 1, Keys.N)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.N)
         ElseIf NextKey = "O" Then
-            RegisterHotKey(Handle, 200, 1, Keys.O)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.O)
         ElseIf NextKey = "P" Then
-            RegisterHotKey(Handle, 200, 1, Keys.P)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.P)
         ElseIf NextKey = "Q" Then
-            RegisterHotKey(Handle, 200, 1, Keys.Q)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.Q)
         ElseIf NextKey = "R" Then
-            RegisterHotKey(Handle, 200, 1, Keys.R)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.R)
         ElseIf NextKey = "S" Then
-            RegisterHotKey(Handle, 200, 1, Keys.S)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.S)
         ElseIf NextKey = "T" Then
-            RegisterHotKey(Handle, 200, 1, Keys.T)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.T)
         ElseIf NextKey = "U" Then
-            RegisterHotKey(Handle, 200, 1, Keys.U)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.U)
         ElseIf NextKey = "V" Then
-            RegisterHotKey(Handle, 200, 1, Keys.V)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.V)
         ElseIf NextKey = "W" Then
-            RegisterHotKey(Handle, 200, 1, Keys.W)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.W)
         ElseIf NextKey = "X" Then
-            RegisterHotKey(Handle, 200, 1, Keys.X)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.X)
         ElseIf NextKey = "Y" Then
-            RegisterHotKey(Handle, 200, 1, Keys.Y)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.Y)
         ElseIf NextKey = "Z" Then
-            RegisterHotKey(Handle, 200, 1, Keys.Z)
+            RegisterHotKey(Handle, 200, MOD_ALT, Keys.Z)
         End If
 
         If BackKey = "A" Then
-            RegisterHotKey(Handle, 300, 1, Keys.A)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.A)
         ElseIf BackKey = "B" Then
-            RegisterHotKey(Handle, 300, 1, Keys.B)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.B)
         ElseIf BackKey = "C" Then
-            RegisterHotKey(Handle, 300, 1, Keys.C)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.C)
         ElseIf BackKey = "D" Then
-            RegisterHotKey(Handle, 300, 1, Keys.D)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.D)
         ElseIf BackKey = "E" Then
-            RegisterHotKey(Handle, 300, 1, Keys.E)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.E)
         ElseIf BackKey = "F" Then
-            RegisterHotKey(Handle, 300, 1, Keys.F)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.F)
         ElseIf BackKey = "G" Then
-            RegisterHotKey(Handle, 300, 1, Keys.G)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.G)
         ElseIf BackKey = "H" Then
-            RegisterHotKey(Handle, 300, 1, Keys.H)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.H)
         ElseIf BackKey = "I" Then
-            RegisterHotKey(Handle, 300, 1, Keys.I)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.I)
         ElseIf BackKey = "J" Then
-            RegisterHotKey(Handle, 300, 1, Keys.J)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.J)
         ElseIf BackKey = "K" Then
-            RegisterHotKey(Handle, 300, 1, Keys.K)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.K)
         ElseIf BackKey = "L" Then
-            RegisterHotKey(Handle, 300, 1, Keys.L)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.L)
         ElseIf BackKey = "M" Then
-            RegisterHotKey(Handle, 300, 1, Keys.M)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.M)
         ElseIf BackKey = "N" Then
-            RegisterHotKey(Handle, 300, 1, Keys.N)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.N)
         ElseIf BackKey = "O" Then
-            RegisterHotKey(Handle, 300, 1, Keys.O)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.O)
         ElseIf BackKey = "P" Then
-            RegisterHotKey(Handle, 300, 1, Keys.P)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.P)
         ElseIf BackKey = "Q" Then
-            RegisterHotKey(Handle, 300, 1, Keys.Q)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.Q)
         ElseIf BackKey = "R" Then
-            RegisterHotKey(Handle, 300, 1, Keys.R)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.R)
         ElseIf BackKey = "S" Then
-            RegisterHotKey(Handle, 300, 1, Keys.S)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.S)
         ElseIf BackKey = "T" Then
-            RegisterHotKey(Handle, 300, 1, Keys.T)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.T)
         ElseIf BackKey = "U" Then
-            RegisterHotKey(Handle, 300, 1, Keys.U)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.U)
         ElseIf BackKey = "V" Then
-            RegisterHotKey(Handle, 300, 1, Keys.V)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.V)
         ElseIf BackKey = "W" Then
-            RegisterHotKey(Handle, 300, 1, Keys.W)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.W)
         ElseIf BackKey = "X" Then
-            RegisterHotKey(Handle, 300, 1, Keys.X)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.X)
         ElseIf BackKey = "Y" Then
-            RegisterHotKey(Handle, 300, 1, Keys.Y)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.Y)
         ElseIf BackKey = "Z" Then
-            RegisterHotKey(Handle, 300, 1, Keys.Z)
+            RegisterHotKey(Handle, 300, MOD_ALT, Keys.Z)
         End If
 
         If StepBackKey = "A" Then
-            RegisterHotKey(Handle, 400, 1, Keys.A)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.A)
         ElseIf StepBackKey = "B" Then
-            RegisterHotKey(Handle, 400, 1, Keys.B)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.B)
         ElseIf StepBackKey = "C" Then
-            RegisterHotKey(Handle, 400, 1, Keys.C)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.C)
         ElseIf StepBackKey = "D" Then
-            RegisterHotKey(Handle, 400, 1, Keys.D)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.D)
         ElseIf StepBackKey = "E" Then
-            RegisterHotKey(Handle, 400, 1, Keys.E)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.E)
         ElseIf StepBackKey = "F" Then
-            RegisterHotKey(Handle, 400, 1, Keys.F)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.F)
         ElseIf StepBackKey = "G" Then
-            RegisterHotKey(Handle, 400, 1, Keys.G)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.G)
         ElseIf StepBackKey = "H" Then
-            RegisterHotKey(Handle, 400, 1, Keys.H)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.H)
         ElseIf StepBackKey = "I" Then
-            RegisterHotKey(Handle, 400, 1, Keys.I)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.I)
         ElseIf StepBackKey = "J" Then
-            RegisterHotKey(Handle, 400, 1, Keys.J)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.J)
         ElseIf StepBackKey = "K" Then
-            RegisterHotKey(Handle, 400, 1, Keys.K)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.K)
         ElseIf StepBackKey = "L" Then
-            RegisterHotKey(Handle, 400, 1, Keys.L)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.L)
         ElseIf StepBackKey = "M" Then
-            RegisterHotKey(Handle, 400, 1, Keys.M)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.M)
         ElseIf StepBackKey = "N" Then
-            RegisterHotKey(Handle, 400, 1, Keys.N)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.N)
         ElseIf StepBackKey = "O" Then
-            RegisterHotKey(Handle, 400, 1, Keys.O)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.O)
         ElseIf StepBackKey = "P" Then
-            RegisterHotKey(Handle, 400, 1, Keys.P)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.P)
         ElseIf StepBackKey = "Q" Then
-            RegisterHotKey(Handle, 400, 1, Keys.Q)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.Q)
         ElseIf StepBackKey = "R" Then
-            RegisterHotKey(Handle, 400, 1, Keys.R)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.R)
         ElseIf StepBackKey = "S" Then
-            RegisterHotKey(Handle, 400, 1, Keys.S)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.S)
         ElseIf StepBackKey = "T" Then
-            RegisterHotKey(Handle, 400, 1, Keys.T)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.T)
         ElseIf StepBackKey = "U" Then
-            RegisterHotKey(Handle, 400, 1, Keys.U)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.U)
         ElseIf StepBackKey = "V" Then
-            RegisterHotKey(Handle, 400, 1, Keys.V)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.V)
         ElseIf StepBackKey = "W" Then
-            RegisterHotKey(Handle, 400, 1, Keys.W)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.W)
         ElseIf StepBackKey = "X" Then
-            RegisterHotKey(Handle, 400, 1, Keys.X)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.X)
         ElseIf StepBackKey = "Y" Then
-            RegisterHotKey(Handle, 400, 1, Keys.Y)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.Y)
         ElseIf StepBackKey = "Z" Then
-            RegisterHotKey(Handle, 400, 1, Keys.Z)
+            RegisterHotKey(Handle, 400, MOD_ALT, Keys.Z)
         End If
 
         If StepForwardKey = "A" Then
-            RegisterHotKey(Handle, 500, 1, Keys.A)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.A)
         ElseIf StepForwardKey = "B" Then
-            RegisterHotKey(Handle, 500, 1, Keys.B)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.B)
         ElseIf StepForwardKey = "C" Then
-            RegisterHotKey(Handle, 500, 1, Keys.C)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.C)
         ElseIf StepForwardKey = "D" Then
-            RegisterHotKey(Handle, 500, 1, Keys.D)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.D)
         ElseIf StepForwardKey = "E" Then
-            RegisterHotKey(Handle, 500, 1, Keys.E)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.E)
         ElseIf StepForwardKey = "F" Then
-            RegisterHotKey(Handle, 500, 1, Keys.F)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.F)
         ElseIf StepForwardKey = "G" Then
-            RegisterHotKey(Handle, 500, 1, Keys.G)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.G)
         ElseIf StepForwardKey = "H" Then
-            RegisterHotKey(Handle, 500, 1, Keys.H)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.H)
         ElseIf StepForwardKey = "I" Then
-            RegisterHotKey(Handle, 500, 1, Keys.I)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.I)
         ElseIf StepForwardKey = "J" Then
-            RegisterHotKey(Handle, 500, 1, Keys.J)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.J)
         ElseIf StepForwardKey = "K" Then
-            RegisterHotKey(Handle, 500, 1, Keys.K)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.K)
         ElseIf StepForwardKey = "L" Then
-            RegisterHotKey(Handle, 500, 1, Keys.L)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.L)
         ElseIf StepForwardKey = "M" Then
-            RegisterHotKey(Handle, 500, 1, Keys.M)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.M)
         ElseIf StepForwardKey = "N" Then
-            RegisterHotKey(Handle, 500, 1, Keys.N)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.N)
         ElseIf StepForwardKey = "O" Then
-            RegisterHotKey(Handle, 500, 1, Keys.O)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.O)
         ElseIf StepForwardKey = "P" Then
-            RegisterHotKey(Handle, 500, 1, Keys.P)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.P)
         ElseIf StepForwardKey = "Q" Then
-            RegisterHotKey(Handle, 500, 1, Keys.Q)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.Q)
         ElseIf StepForwardKey = "R" Then
-            RegisterHotKey(Handle, 500, 1, Keys.R)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.R)
         ElseIf StepForwardKey = "S" Then
-            RegisterHotKey(Handle, 500, 1, Keys.S)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.S)
         ElseIf StepForwardKey = "T" Then
-            RegisterHotKey(Handle, 500, 1, Keys.T)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.T)
         ElseIf StepForwardKey = "U" Then
-            RegisterHotKey(Handle, 500, 1, Keys.U)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.U)
         ElseIf StepForwardKey = "V" Then
-            RegisterHotKey(Handle, 500, 1, Keys.V)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.V)
         ElseIf StepForwardKey = "W" Then
-            RegisterHotKey(Handle, 500, 1, Keys.W)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.W)
         ElseIf StepForwardKey = "X" Then
-            RegisterHotKey(Handle, 500, 1, Keys.X)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.X)
         ElseIf StepForwardKey = "Y" Then
-            RegisterHotKey(Handle, 500, 1, Keys.Y)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.Y)
         ElseIf StepForwardKey = "Z" Then
-            RegisterHotKey(Handle, 500, 1, Keys.Z)
+            RegisterHotKey(Handle, 500, MOD_ALT, Keys.Z)
         End If
     End Sub
 
@@ -304,12 +304,12 @@ Partial Public Class Form1
     Handles PlayShortCutComboBox.SelectionChangeCommitted
         ' The selected string is read before the list changes, because RemoveAt(0) shifts the
         ' items and can move or clear the selection.
-        Dim st As String = CStr(PlayShortCutComboBox.SelectedItem)
+        Dim NewKey As String = CStr(PlayShortCutComboBox.SelectedItem)
         ' Item 0 is the slot for the current choice. The old entry there is dropped and the new
         ' letter takes its place, while the letter also stays at its usual position further down.
         ' This needs at least one item, which a committed selection guarantees.
         PlayShortCutComboBox.Items.RemoveAt(0)
-        PlayShortCutComboBox.Items.Insert(0, st)
+        PlayShortCutComboBox.Items.Insert(0, NewKey)
         ' The file is written after the new letter is already in slot 0.
         SaveComboBox(PlayShortCutComboBox, AppPath & "\Support\Control\PlayShortcut.txt")
         ' SetShortCutKeys reads Text, so the selection moves to slot 0 first. Otherwise Text could
@@ -323,36 +323,36 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub NextShortCutComboBox_SelectionChangeCommitted(sender As Object, e As EventArgs) _
     Handles NextShortCutComboBox.SelectionChangeCommitted
-        Dim st As String = CStr(NextShortCutComboBox.SelectedItem)
+        Dim NewKey As String = CStr(NextShortCutComboBox.SelectedItem)
         NextShortCutComboBox.Items.RemoveAt(0)
-        NextShortCutComboBox.Items.Insert(0, st)
+        NextShortCutComboBox.Items.Insert(0, NewKey)
         SaveComboBox(NextShortCutComboBox, AppPath & "\Support\Control\NextShortcut.txt")
         NextShortCutComboBox.SelectedIndex = 0
         SetShortCutKeys()
     End Sub
     Private Sub BackShortCutComboBox_SelectionChangeCommitted(sender As Object, e As EventArgs) _
     Handles BackShortCutComboBox.SelectionChangeCommitted
-        Dim st As String = CStr(BackShortCutComboBox.SelectedItem)
+        Dim NewKey As String = CStr(BackShortCutComboBox.SelectedItem)
         BackShortCutComboBox.Items.RemoveAt(0)
-        BackShortCutComboBox.Items.Insert(0, st)
+        BackShortCutComboBox.Items.Insert(0, NewKey)
         SaveComboBox(BackShortCutComboBox, AppPath & "\Support\Control\BackShortcut.txt")
         BackShortCutComboBox.SelectedIndex = 0
         SetShortCutKeys()
     End Sub
     Private Sub StepBackShortCutComboBox_SelectionChangeCommitted(sender As Object, e As EventArgs) _
     Handles StepBackShortCutComboBox.SelectionChangeCommitted
-        Dim st As String = CStr(StepBackShortCutComboBox.SelectedItem)
+        Dim NewKey As String = CStr(StepBackShortCutComboBox.SelectedItem)
         StepBackShortCutComboBox.Items.RemoveAt(0)
-        StepBackShortCutComboBox.Items.Insert(0, st)
+        StepBackShortCutComboBox.Items.Insert(0, NewKey)
         SaveComboBox(StepBackShortCutComboBox, AppPath & "\Support\Control\StepBackShortcut.txt")
         StepBackShortCutComboBox.SelectedIndex = 0
         SetShortCutKeys()
     End Sub
     Private Sub StepForwardShortCutComboBox_SelectionChangeCommitted(sender As Object, e As EventArgs) _
     Handles StepForwardShortCutComboBox.SelectionChangeCommitted
-        Dim st As String = CStr(StepForwardShortCutComboBox.SelectedItem)
+        Dim NewKey As String = CStr(StepForwardShortCutComboBox.SelectedItem)
         StepForwardShortCutComboBox.Items.RemoveAt(0)
-        StepForwardShortCutComboBox.Items.Insert(0, st)
+        StepForwardShortCutComboBox.Items.Insert(0, NewKey)
         SaveComboBox(StepForwardShortCutComboBox, AppPath & "\Support\Control\StepForwardShortcut.txt")
         StepForwardShortCutComboBox.SelectedIndex = 0
         SetShortCutKeys()
@@ -373,7 +373,7 @@ Partial Public Class Form1
             AppPath = GetAppPath()
             CommonAppPath = GetCommonAppPath()
             CopyCommonAppFiles()
-            CalculatedlobalVariables()
+            CalculateGlobalVariables()
             DeleteWMVFiles()
             CheckForUpdatesView()
             ' The combo boxes are filled before SetShortCutKeys because it reads their Text. In

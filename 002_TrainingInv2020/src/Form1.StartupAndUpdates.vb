@@ -217,10 +217,9 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub ScaleTheText()
         Dim ScreenGraphics As Graphics
-        Dim x As String
+        Dim ScreenDpi As String
         Dim factor As Double
         Dim ScaleFont As Font
-        Dim Lesson1Font As Font
         Dim NewSize As Integer
         Dim NowPlayingFont As Font
         Dim NowPlayingSize As Integer
@@ -233,15 +232,14 @@ Partial Public Class Form1
         Dim LabelFont As Font
         Dim LabelSize As Integer
         ScreenGraphics = Graphics.FromHwnd(Me.Handle)
-        x = ScreenGraphics.DpiX.ToString()
-        ' DpiX is compared as text, and "96" / x relies on VB converting both strings to Double.
-        If x <> "96" And StartTheCourseClicked <> 1 Then 'Does the screen use a scaling other than 96 DPI?
-            factor = "96" / x
+        ScreenDpi = ScreenGraphics.DpiX.ToString()
+        ' DpiX is compared as text, and "96" / ScreenDpi relies on VB converting both strings to Double.
+        If ScreenDpi <> "96" And StartTheCourseClicked <> 1 Then 'Does the screen use a scaling other than 96 DPI?
+            factor = "96" / ScreenDpi
             ' LessonNameText2, SpeedText and VolumeText take LessonNameText1's font name, size and
             ' style, so their own fonts are replaced rather than scaled.
             ScaleFont = LessonNameText1.Font
-            Lesson1Font = LessonNameText1.Font
-            NewSize = Lesson1Font.Size * factor
+            NewSize = ScaleFont.Size * factor
             LessonNameText1.Font = New Font(ScaleFont.Name, NewSize, ScaleFont.Style)
             LessonNameText2.Font = New Font(ScaleFont.Name, NewSize, ScaleFont.Style)
             SpeedText.Font = New Font(ScaleFont.Name, NewSize, ScaleFont.Style)
@@ -332,7 +330,7 @@ Partial Public Class Form1
     ''' Any CADSoftware value other than "Inventor", including an empty one, maps to "SW".
     ''' DownloadFile builds its URL from this abbreviation, so it must be set before any download.
     ''' </summary>
-    Private Sub CalculatedlobalVariables()
+    Private Sub CalculateGlobalVariables()
         If CADSoftware = "Inventor" Then
             CADSoftwareAbbreviation = "Inv"
         Else
@@ -491,14 +489,14 @@ Partial Public Class Form1
     ''' case-sensitive. A missing or empty file returns False. LoadingComboBox only serves as
     ''' scratch space and is left empty either way.
     ''' </summary>
-    Private Function FileRedirected(TheDownlaodFile As String) As Boolean
+    Private Function FileRedirected(TheDownloadFile As String) As Boolean
         Dim NotFound As Boolean
         Dim FileCounter As Integer
         NotFound = False
         FileCounter = 0
         LoadingComboBox.Items.Clear()
-        If System.IO.File.Exists(TheDownlaodFile) Then
-            LoadComboBox(LoadingComboBox, TheDownlaodFile)
+        If System.IO.File.Exists(TheDownloadFile) Then
+            LoadComboBox(LoadingComboBox, TheDownloadFile)
             FileCounter = LoadingComboBox.Items.Count
             ' Scans from the last item to the first. Setting FileCounter to 0 on a match ends the
             ' loop early.
