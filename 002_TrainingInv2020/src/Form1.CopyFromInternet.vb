@@ -100,7 +100,7 @@ Partial Public Class Form1
     ''' Moves one file from Support\Data to Support\Control. If the source file is missing, nothing
     ''' happens.
     ''' </summary>
-    Private Sub MoveToContorl(TheMoveFile As String)
+    Private Sub MoveToControl(TheMoveFile As String)
         If System.IO.File.Exists(CommonAppPath & "\Support\Data\" & TheMoveFile) = True Then
             ' Clearing the attributes first keeps File.Delete from failing on a read-only file.
             System.IO.File.SetAttributes(CommonAppPath & "\Support\Data\" & TheMoveFile, System.IO.FileAttributes.Normal)
@@ -429,7 +429,7 @@ Partial Public Class Form1
         ' files, so trial progress never overwrites LessonsAC.txt or HISTORYAC.txt. Both lists are
         ' saved on every call, even when nothing changed.
         If TrialMode = 00 Then
-            ' These files are under AppPath, while lesson data and MoveToContorl use
+            ' These files are under AppPath, while lesson data and MoveToControl use
             ' CommonAppPath.
             Call SaveComboBox(LessonsComboBox, AppPath & "\Support\Control\LessonsAC.txt")
             Call SaveComboBox(HistoryComboBox, AppPath & "\Support\Control\HISTORYAC.txt")
