@@ -22,7 +22,7 @@ Partial Public Class Form1
         Dim LLHTML As String = ""
         ' This is the length of the notice block, shared by every box. Each removal loop counts it
         ' down to 0.
-        Dim intProb As Integer = 7
+        Dim LinesToRemove As Integer = 7
 
         'check if the text is in the ComboBox
         If LLHTMLComboBox.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") Then
@@ -32,26 +32,26 @@ Partial Public Class Form1
             ' ArgumentOutOfRangeException.
             ii = LLHTMLComboBox.Items.IndexOf(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") - 2
             'if it is remove the next 7 lines
-            While intProb <> 0
+            While LinesToRemove <> 0
                 ' Removing at the same index each pass works because each removal shifts the later
                 ' items up by one, so seven passes take out items ii through ii+6.
                 LLHTMLComboBox.Items.RemoveAt(ii)
-                intProb -= 1
+                LinesToRemove -= 1
             End While
-            ' The loop leaves intProb at 0, and every later box tests it with While intProb <> 0.
-            ' Without this reset no later box would lose its notice block.
-            intProb = 7
+            ' The loop leaves LinesToRemove at 0, and every later box tests it with While
+            ' LinesToRemove <> 0. Without this reset no later box would lose its notice block.
+            LinesToRemove = 7
         End If
         ' Each numbered box gets the same two steps. The notice block is removed first, and then
         ' the lesson line is searched for again, so its index already reflects the removal.
         If LLHTMLComboBox1.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") Then
             ii = LLHTMLComboBox1.Items.IndexOf(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") - 2
             'if it is remove the next 7 lines
-            While intProb <> 0
+            While LinesToRemove <> 0
                 LLHTMLComboBox1.Items.RemoveAt(ii)
-                intProb -= 1
+                LinesToRemove -= 1
             End While
-            intProb = 7
+            LinesToRemove = 7
         End If
         'remove the Red Lesson Text
         If LLHTMLComboBox1.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td><a href=" & Chr(34) & TheLesson & ".htm" & Chr(34) & ">&nbsp;&nbsp;&nbsp;&nbsp;" & "<span class=" & Chr(34) & "RedText" & Chr(34) & ">" & TheLesson & "</span></a>&nbsp;</td>") Then
@@ -67,12 +67,12 @@ Partial Public Class Form1
             ' Removes the 22 characters of <span class="RedText">. The first "<span" in the line
             ' is the one cut, and the href holding TheLesson comes before the span. So TheLesson
             ' must not contain "<span" or "</span>".
-            Dim str As String = LLHTML.Remove(kk, 22)
-            kk = str.IndexOf("</span>")
+            Dim WithoutOpenSpan As String = LLHTML.Remove(kk, 22)
+            kk = WithoutOpenSpan.IndexOf("</span>")
             ' Removes the 7-character closing </span>. Example for lesson L3: &nbsp;<span
             ' class="RedText">L3</span></a> becomes &nbsp;L3</a>, and the rest of the line is
             ' kept.
-            LLHTML = str.Remove(kk, 7)
+            LLHTML = WithoutOpenSpan.Remove(kk, 7)
             ' Removing and inserting at the same index keeps the line at its place in the page
             ' order. Only the first matching line in a box is changed.
             LLHTMLComboBox1.Items.RemoveAt(ii)
@@ -81,11 +81,11 @@ Partial Public Class Form1
         If LLHTMLComboBox2.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") Then
             ii = LLHTMLComboBox2.Items.IndexOf(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") - 2
             'if it is remove the next 7 lines
-            While intProb <> 0
+            While LinesToRemove <> 0
                 LLHTMLComboBox2.Items.RemoveAt(ii)
-                intProb -= 1
+                LinesToRemove -= 1
             End While
-            intProb = 7
+            LinesToRemove = 7
         End If
         'remove the Red Lesson Text
         If LLHTMLComboBox2.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td><a href=" & Chr(34) & TheLesson & ".htm" & Chr(34) & ">&nbsp;&nbsp;&nbsp;&nbsp;" & "<span class=" & Chr(34) & "RedText" & Chr(34) & ">" & TheLesson & "</span></a>&nbsp;</td>") Then
@@ -93,20 +93,20 @@ Partial Public Class Form1
             LLHTMLComboBox2.SelectedIndex = ii
             LLHTML = LLHTMLComboBox2.Text
             kk = LLHTML.IndexOf("<span")
-            Dim str As String = LLHTML.Remove(kk, 22)
-            kk = str.IndexOf("</span>")
-            LLHTML = str.Remove(kk, 7)
+            Dim WithoutOpenSpan As String = LLHTML.Remove(kk, 22)
+            kk = WithoutOpenSpan.IndexOf("</span>")
+            LLHTML = WithoutOpenSpan.Remove(kk, 7)
             LLHTMLComboBox2.Items.RemoveAt(ii)
             LLHTMLComboBox2.Items.Insert(ii, LLHTML)
         End If
         If LLHTMLComboBox3.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") Then
             ii = LLHTMLComboBox3.Items.IndexOf(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") - 2
             'if it is remove the next 7 lines
-            While intProb <> 0
+            While LinesToRemove <> 0
                 LLHTMLComboBox3.Items.RemoveAt(ii)
-                intProb -= 1
+                LinesToRemove -= 1
             End While
-            intProb = 7
+            LinesToRemove = 7
         End If
         'remove the Red Lesson Text
         If LLHTMLComboBox3.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td><a href=" & Chr(34) & TheLesson & ".htm" & Chr(34) & ">&nbsp;&nbsp;&nbsp;&nbsp;" & "<span class=" & Chr(34) & "RedText" & Chr(34) & ">" & TheLesson & "</span></a>&nbsp;</td>") Then
@@ -114,20 +114,20 @@ Partial Public Class Form1
             LLHTMLComboBox3.SelectedIndex = ii
             LLHTML = LLHTMLComboBox3.Text
             kk = LLHTML.IndexOf("<span")
-            Dim str As String = LLHTML.Remove(kk, 22)
-            kk = str.IndexOf("</span>")
-            LLHTML = str.Remove(kk, 7)
+            Dim WithoutOpenSpan As String = LLHTML.Remove(kk, 22)
+            kk = WithoutOpenSpan.IndexOf("</span>")
+            LLHTML = WithoutOpenSpan.Remove(kk, 7)
             LLHTMLComboBox3.Items.RemoveAt(ii)
             LLHTMLComboBox3.Items.Insert(ii, LLHTML)
         End If
         If LLHTMLComboBox4.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") Then
             ii = LLHTMLComboBox4.Items.IndexOf(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") - 2
             'if it is remove the next 7 lines
-            While intProb <> 0
+            While LinesToRemove <> 0
                 LLHTMLComboBox4.Items.RemoveAt(ii)
-                intProb -= 1
+                LinesToRemove -= 1
             End While
-            intProb = 7
+            LinesToRemove = 7
         End If
         'remove the Red Lesson Text
         If LLHTMLComboBox4.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td><a href=" & Chr(34) & TheLesson & ".htm" & Chr(34) & ">&nbsp;&nbsp;&nbsp;&nbsp;" & "<span class=" & Chr(34) & "RedText" & Chr(34) & ">" & TheLesson & "</span></a>&nbsp;</td>") Then
@@ -135,20 +135,20 @@ Partial Public Class Form1
             LLHTMLComboBox4.SelectedIndex = ii
             LLHTML = LLHTMLComboBox4.Text
             kk = LLHTML.IndexOf("<span")
-            Dim str As String = LLHTML.Remove(kk, 22)
-            kk = str.IndexOf("</span>")
-            LLHTML = str.Remove(kk, 7)
+            Dim WithoutOpenSpan As String = LLHTML.Remove(kk, 22)
+            kk = WithoutOpenSpan.IndexOf("</span>")
+            LLHTML = WithoutOpenSpan.Remove(kk, 7)
             LLHTMLComboBox4.Items.RemoveAt(ii)
             LLHTMLComboBox4.Items.Insert(ii, LLHTML)
         End If
         If LLHTMLComboBox5.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") Then
             ii = LLHTMLComboBox5.Items.IndexOf(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") - 2
             'if it is remove the next 7 lines
-            While intProb <> 0
+            While LinesToRemove <> 0
                 LLHTMLComboBox5.Items.RemoveAt(ii)
-                intProb -= 1
+                LinesToRemove -= 1
             End While
-            intProb = 7
+            LinesToRemove = 7
         End If
         'remove the Red Lesson Text
         If LLHTMLComboBox5.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td><a href=" & Chr(34) & TheLesson & ".htm" & Chr(34) & ">&nbsp;&nbsp;&nbsp;&nbsp;" & "<span class=" & Chr(34) & "RedText" & Chr(34) & ">" & TheLesson & "</span></a>&nbsp;</td>") Then
@@ -156,20 +156,20 @@ Partial Public Class Form1
             LLHTMLComboBox5.SelectedIndex = ii
             LLHTML = LLHTMLComboBox5.Text
             kk = LLHTML.IndexOf("<span")
-            Dim str As String = LLHTML.Remove(kk, 22)
-            kk = str.IndexOf("</span>")
-            LLHTML = str.Remove(kk, 7)
+            Dim WithoutOpenSpan As String = LLHTML.Remove(kk, 22)
+            kk = WithoutOpenSpan.IndexOf("</span>")
+            LLHTML = WithoutOpenSpan.Remove(kk, 7)
             LLHTMLComboBox5.Items.RemoveAt(ii)
             LLHTMLComboBox5.Items.Insert(ii, LLHTML)
         End If
         If LLHTMLComboBox6.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") Then
             ii = LLHTMLComboBox6.Items.IndexOf(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") - 2
             'if it is remove the next 7 lines
-            While intProb <> 0
+            While LinesToRemove <> 0
                 LLHTMLComboBox6.Items.RemoveAt(ii)
-                intProb -= 1
+                LinesToRemove -= 1
             End While
-            intProb = 7
+            LinesToRemove = 7
         End If
         'remove the Red Lesson Text
         If LLHTMLComboBox6.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td><a href=" & Chr(34) & TheLesson & ".htm" & Chr(34) & ">&nbsp;&nbsp;&nbsp;&nbsp;" & "<span class=" & Chr(34) & "RedText" & Chr(34) & ">" & TheLesson & "</span></a>&nbsp;</td>") Then
@@ -177,20 +177,20 @@ Partial Public Class Form1
             LLHTMLComboBox6.SelectedIndex = ii
             LLHTML = LLHTMLComboBox6.Text
             kk = LLHTML.IndexOf("<span")
-            Dim str As String = LLHTML.Remove(kk, 22)
-            kk = str.IndexOf("</span>")
-            LLHTML = str.Remove(kk, 7)
+            Dim WithoutOpenSpan As String = LLHTML.Remove(kk, 22)
+            kk = WithoutOpenSpan.IndexOf("</span>")
+            LLHTML = WithoutOpenSpan.Remove(kk, 7)
             LLHTMLComboBox6.Items.RemoveAt(ii)
             LLHTMLComboBox6.Items.Insert(ii, LLHTML)
         End If
         If LLHTMLComboBox7.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") Then
             ii = LLHTMLComboBox7.Items.IndexOf(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") - 2
             'if it is remove the next 7 lines
-            While intProb <> 0
+            While LinesToRemove <> 0
                 LLHTMLComboBox7.Items.RemoveAt(ii)
-                intProb -= 1
+                LinesToRemove -= 1
             End While
-            intProb = 7
+            LinesToRemove = 7
         End If
         'remove the Red Lesson Text
         If LLHTMLComboBox7.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td><a href=" & Chr(34) & TheLesson & ".htm" & Chr(34) & ">&nbsp;&nbsp;&nbsp;&nbsp;" & "<span class=" & Chr(34) & "RedText" & Chr(34) & ">" & TheLesson & "</span></a>&nbsp;</td>") Then
@@ -198,20 +198,20 @@ Partial Public Class Form1
             LLHTMLComboBox7.SelectedIndex = ii
             LLHTML = LLHTMLComboBox7.Text
             kk = LLHTML.IndexOf("<span")
-            Dim str As String = LLHTML.Remove(kk, 22)
-            kk = str.IndexOf("</span>")
-            LLHTML = str.Remove(kk, 7)
+            Dim WithoutOpenSpan As String = LLHTML.Remove(kk, 22)
+            kk = WithoutOpenSpan.IndexOf("</span>")
+            LLHTML = WithoutOpenSpan.Remove(kk, 7)
             LLHTMLComboBox7.Items.RemoveAt(ii)
             LLHTMLComboBox7.Items.Insert(ii, LLHTML)
         End If
         If LLHTMLComboBox8.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") Then
             ii = LLHTMLComboBox8.Items.IndexOf(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") - 2
             'if it is remove the next 7 lines
-            While intProb <> 0
+            While LinesToRemove <> 0
                 LLHTMLComboBox8.Items.RemoveAt(ii)
-                intProb -= 1
+                LinesToRemove -= 1
             End While
-            intProb = 7
+            LinesToRemove = 7
         End If
         'remove the Red Lesson Text
         If LLHTMLComboBox8.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td><a href=" & Chr(34) & TheLesson & ".htm" & Chr(34) & ">&nbsp;&nbsp;&nbsp;&nbsp;" & "<span class=" & Chr(34) & "RedText" & Chr(34) & ">" & TheLesson & "</span></a>&nbsp;</td>") Then
@@ -219,20 +219,20 @@ Partial Public Class Form1
             LLHTMLComboBox8.SelectedIndex = ii
             LLHTML = LLHTMLComboBox8.Text
             kk = LLHTML.IndexOf("<span")
-            Dim str As String = LLHTML.Remove(kk, 22)
-            kk = str.IndexOf("</span>")
-            LLHTML = str.Remove(kk, 7)
+            Dim WithoutOpenSpan As String = LLHTML.Remove(kk, 22)
+            kk = WithoutOpenSpan.IndexOf("</span>")
+            LLHTML = WithoutOpenSpan.Remove(kk, 7)
             LLHTMLComboBox8.Items.RemoveAt(ii)
             LLHTMLComboBox8.Items.Insert(ii, LLHTML)
         End If
         If LLHTMLComboBox9.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") Then
             ii = LLHTMLComboBox9.Items.IndexOf(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") - 2
             'if it is remove the next 7 lines
-            While intProb <> 0
+            While LinesToRemove <> 0
                 LLHTMLComboBox9.Items.RemoveAt(ii)
-                intProb -= 1
+                LinesToRemove -= 1
             End While
-            intProb = 7
+            LinesToRemove = 7
         End If
         'remove the Red Lesson Text
         If LLHTMLComboBox9.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td><a href=" & Chr(34) & TheLesson & ".htm" & Chr(34) & ">&nbsp;&nbsp;&nbsp;&nbsp;" & "<span class=" & Chr(34) & "RedText" & Chr(34) & ">" & TheLesson & "</span></a>&nbsp;</td>") Then
@@ -240,20 +240,20 @@ Partial Public Class Form1
             LLHTMLComboBox9.SelectedIndex = ii
             LLHTML = LLHTMLComboBox9.Text
             kk = LLHTML.IndexOf("<span")
-            Dim str As String = LLHTML.Remove(kk, 22)
-            kk = str.IndexOf("</span>")
-            LLHTML = str.Remove(kk, 7)
+            Dim WithoutOpenSpan As String = LLHTML.Remove(kk, 22)
+            kk = WithoutOpenSpan.IndexOf("</span>")
+            LLHTML = WithoutOpenSpan.Remove(kk, 7)
             LLHTMLComboBox9.Items.RemoveAt(ii)
             LLHTMLComboBox9.Items.Insert(ii, LLHTML)
         End If
         If LLHTMLComboBox10.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") Then
             ii = LLHTMLComboBox10.Items.IndexOf(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") - 2
             'if it is remove the next 7 lines
-            While intProb <> 0
+            While LinesToRemove <> 0
                 LLHTMLComboBox10.Items.RemoveAt(ii)
-                intProb -= 1
+                LinesToRemove -= 1
             End While
-            intProb = 7
+            LinesToRemove = 7
         End If
         'remove the Red Lesson Text
         If LLHTMLComboBox10.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td><a href=" & Chr(34) & TheLesson & ".htm" & Chr(34) & ">&nbsp;&nbsp;&nbsp;&nbsp;" & "<span class=" & Chr(34) & "RedText" & Chr(34) & ">" & TheLesson & "</span></a>&nbsp;</td>") Then
@@ -261,20 +261,20 @@ Partial Public Class Form1
             LLHTMLComboBox10.SelectedIndex = ii
             LLHTML = LLHTMLComboBox10.Text
             kk = LLHTML.IndexOf("<span")
-            Dim str As String = LLHTML.Remove(kk, 22)
-            kk = str.IndexOf("</span>")
-            LLHTML = str.Remove(kk, 7)
+            Dim WithoutOpenSpan As String = LLHTML.Remove(kk, 22)
+            kk = WithoutOpenSpan.IndexOf("</span>")
+            LLHTML = WithoutOpenSpan.Remove(kk, 7)
             LLHTMLComboBox10.Items.RemoveAt(ii)
             LLHTMLComboBox10.Items.Insert(ii, LLHTML)
         End If
         If LLHTMLComboBox11.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") Then
             ii = LLHTMLComboBox11.Items.IndexOf(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") - 2
             'if it is remove the next 7 lines
-            While intProb <> 0
+            While LinesToRemove <> 0
                 LLHTMLComboBox11.Items.RemoveAt(ii)
-                intProb -= 1
+                LinesToRemove -= 1
             End While
-            intProb = 7
+            LinesToRemove = 7
         End If
         'remove the Red Lesson Text
         If LLHTMLComboBox11.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td><a href=" & Chr(34) & TheLesson & ".htm" & Chr(34) & ">&nbsp;&nbsp;&nbsp;&nbsp;" & "<span class=" & Chr(34) & "RedText" & Chr(34) & ">" & TheLesson & "</span></a>&nbsp;</td>") Then
@@ -282,20 +282,20 @@ Partial Public Class Form1
             LLHTMLComboBox11.SelectedIndex = ii
             LLHTML = LLHTMLComboBox11.Text
             kk = LLHTML.IndexOf("<span")
-            Dim str As String = LLHTML.Remove(kk, 22)
-            kk = str.IndexOf("</span>")
-            LLHTML = str.Remove(kk, 7)
+            Dim WithoutOpenSpan As String = LLHTML.Remove(kk, 22)
+            kk = WithoutOpenSpan.IndexOf("</span>")
+            LLHTML = WithoutOpenSpan.Remove(kk, 7)
             LLHTMLComboBox11.Items.RemoveAt(ii)
             LLHTMLComboBox11.Items.Insert(ii, LLHTML)
         End If
         If LLHTMLComboBox12.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") Then
             ii = LLHTMLComboBox12.Items.IndexOf(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") - 2
             'if it is remove the next 7 lines
-            While intProb <> 0
+            While LinesToRemove <> 0
                 LLHTMLComboBox12.Items.RemoveAt(ii)
-                intProb -= 1
+                LinesToRemove -= 1
             End While
-            intProb = 7
+            LinesToRemove = 7
         End If
         'remove the Red Lesson Text
         If LLHTMLComboBox12.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td><a href=" & Chr(34) & TheLesson & ".htm" & Chr(34) & ">&nbsp;&nbsp;&nbsp;&nbsp;" & "<span class=" & Chr(34) & "RedText" & Chr(34) & ">" & TheLesson & "</span></a>&nbsp;</td>") Then
@@ -303,20 +303,20 @@ Partial Public Class Form1
             LLHTMLComboBox12.SelectedIndex = ii
             LLHTML = LLHTMLComboBox12.Text
             kk = LLHTML.IndexOf("<span")
-            Dim str As String = LLHTML.Remove(kk, 22)
-            kk = str.IndexOf("</span>")
-            LLHTML = str.Remove(kk, 7)
+            Dim WithoutOpenSpan As String = LLHTML.Remove(kk, 22)
+            kk = WithoutOpenSpan.IndexOf("</span>")
+            LLHTML = WithoutOpenSpan.Remove(kk, 7)
             LLHTMLComboBox12.Items.RemoveAt(ii)
             LLHTMLComboBox12.Items.Insert(ii, LLHTML)
         End If
         If LLHTMLComboBox13.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") Then
             ii = LLHTMLComboBox13.Items.IndexOf(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") - 2
             'if it is remove the next 7 lines
-            While intProb <> 0
+            While LinesToRemove <> 0
                 LLHTMLComboBox13.Items.RemoveAt(ii)
-                intProb -= 1
+                LinesToRemove -= 1
             End While
-            intProb = 7
+            LinesToRemove = 7
         End If
         'remove the Red Lesson Text
         If LLHTMLComboBox13.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td><a href=" & Chr(34) & TheLesson & ".htm" & Chr(34) & ">&nbsp;&nbsp;&nbsp;&nbsp;" & "<span class=" & Chr(34) & "RedText" & Chr(34) & ">" & TheLesson & "</span></a>&nbsp;</td>") Then
@@ -324,20 +324,20 @@ Partial Public Class Form1
             LLHTMLComboBox13.SelectedIndex = ii
             LLHTML = LLHTMLComboBox13.Text
             kk = LLHTML.IndexOf("<span")
-            Dim str As String = LLHTML.Remove(kk, 22)
-            kk = str.IndexOf("</span>")
-            LLHTML = str.Remove(kk, 7)
+            Dim WithoutOpenSpan As String = LLHTML.Remove(kk, 22)
+            kk = WithoutOpenSpan.IndexOf("</span>")
+            LLHTML = WithoutOpenSpan.Remove(kk, 7)
             LLHTMLComboBox13.Items.RemoveAt(ii)
             LLHTMLComboBox13.Items.Insert(ii, LLHTML)
         End If
         If LLHTMLComboBox14.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") Then
             ii = LLHTMLComboBox14.Items.IndexOf(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") - 2
             'if it is remove the next 7 lines
-            While intProb <> 0
+            While LinesToRemove <> 0
                 LLHTMLComboBox14.Items.RemoveAt(ii)
-                intProb -= 1
+                LinesToRemove -= 1
             End While
-            intProb = 7
+            LinesToRemove = 7
         End If
         'remove the Red Lesson Text
         If LLHTMLComboBox14.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td><a href=" & Chr(34) & TheLesson & ".htm" & Chr(34) & ">&nbsp;&nbsp;&nbsp;&nbsp;" & "<span class=" & Chr(34) & "RedText" & Chr(34) & ">" & TheLesson & "</span></a>&nbsp;</td>") Then
@@ -345,20 +345,20 @@ Partial Public Class Form1
             LLHTMLComboBox14.SelectedIndex = ii
             LLHTML = LLHTMLComboBox14.Text
             kk = LLHTML.IndexOf("<span")
-            Dim str As String = LLHTML.Remove(kk, 22)
-            kk = str.IndexOf("</span>")
-            LLHTML = str.Remove(kk, 7)
+            Dim WithoutOpenSpan As String = LLHTML.Remove(kk, 22)
+            kk = WithoutOpenSpan.IndexOf("</span>")
+            LLHTML = WithoutOpenSpan.Remove(kk, 7)
             LLHTMLComboBox14.Items.RemoveAt(ii)
             LLHTMLComboBox14.Items.Insert(ii, LLHTML)
         End If
         If LLHTMLComboBox15.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") Then
             ii = LLHTMLComboBox15.Items.IndexOf(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td class=" & Chr(34) & "RedText" & Chr(34) & ">Trial Lessons are in Red text.</td>") - 2
             'if it is remove the next 7 lines
-            While intProb <> 0
+            While LinesToRemove <> 0
                 LLHTMLComboBox15.Items.RemoveAt(ii)
-                intProb -= 1
+                LinesToRemove -= 1
             End While
-            intProb = 7
+            LinesToRemove = 7
         End If
         'remove the Red Lesson Text
         If LLHTMLComboBox15.Items.Contains(Chr(32) & Chr(32) & Chr(32) & Chr(32) & "<td><a href=" & Chr(34) & TheLesson & ".htm" & Chr(34) & ">&nbsp;&nbsp;&nbsp;&nbsp;" & "<span class=" & Chr(34) & "RedText" & Chr(34) & ">" & TheLesson & "</span></a>&nbsp;</td>") Then
@@ -366,9 +366,9 @@ Partial Public Class Form1
             LLHTMLComboBox15.SelectedIndex = ii
             LLHTML = LLHTMLComboBox15.Text
             kk = LLHTML.IndexOf("<span")
-            Dim str As String = LLHTML.Remove(kk, 22)
-            kk = str.IndexOf("</span>")
-            LLHTML = str.Remove(kk, 7)
+            Dim WithoutOpenSpan As String = LLHTML.Remove(kk, 22)
+            kk = WithoutOpenSpan.IndexOf("</span>")
+            LLHTML = WithoutOpenSpan.Remove(kk, 7)
             LLHTMLComboBox15.Items.RemoveAt(ii)
             LLHTMLComboBox15.Items.Insert(ii, LLHTML)
         End If
