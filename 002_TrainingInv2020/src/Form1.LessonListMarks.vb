@@ -373,9 +373,9 @@ Partial Public Class Form1
             LLHTMLComboBox15.Items.Insert(ii, LLHTML)
         End If
     End Sub
-    'adds the bold to which ever Lessons has the interrupter and voiding in it.
+    'adds the bold to every lesson in the history list.
     Private Sub LLHTMLAddBold()
-        Dim ImageCaption As String = ""
+        Dim TheLesson As String = ""
         ' Walks the history from the last item to the first. An empty list does nothing. A
         ' non-empty list is left with index 0 selected.
         Dim intI As Integer = HistoryComboBox.Items.Count
@@ -385,8 +385,8 @@ Partial Public Class Form1
             ' Each item is read through the selection, so each step can raise HistoryComboBox's
             ' selection events before LLHTMLHistUpdate runs.
             HistoryComboBox.SelectedIndex = intI
-            ImageCaption = HistoryComboBox.Text
-            LLHTMLHistUpdate(ImageCaption)
+            TheLesson = HistoryComboBox.Text
+            LLHTMLHistUpdate(TheLesson)
         End While
     End Sub
 
