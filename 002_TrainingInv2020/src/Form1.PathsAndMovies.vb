@@ -471,9 +471,9 @@ startsuper:
             ' And evaluates both sides, so FileSizeOK also runs when the file is missing. A
             ' missing or short file plays NotFound.wmv if it exists.
             If File.Exists(CommonAppPath & "\Support\Data\" & EncText & ".ENCRYPTED") And FileSizeOK(EncText) Then
-                Dim UnZCFLFile As String = UnZipTheFile(EncText)
-                If File.Exists(UnZCFLFile) Then
-                    Player1.URL = UnZCFLFile
+                Dim MovieFile As String = UnZipTheFile(EncText)
+                If File.Exists(MovieFile) Then
+                    Player1.URL = MovieFile
                     Player1.stretchToFit = True
                 Else
 
@@ -500,12 +500,12 @@ startsuper:
         MasterComboBox.SelectedIndex = New_Index
         EncComboBox.SelectedIndex = New_Index
         Dim EncText As String = EncComboBox.Text
-        Dim UZCFLFile As String = UnZipTheFile(EncText)
+        Dim MovieFile As String = UnZipTheFile(EncText)
 
         ' If the unzipped file is missing, the player keeps its current clip and no message is
         ' shown.
-        If File.Exists(UZCFLFile) Then
-            Player1.URL = UZCFLFile
+        If File.Exists(MovieFile) Then
+            Player1.URL = MovieFile
             Player1.stretchToFit = True
         End If
 
@@ -554,7 +554,7 @@ startsuper:
         End If
 
         Dim x As Integer = 0
-        Dim tempstring As String = Helpname
+        Dim FullHelpName As String = Helpname
         ' Titles longer than 17 characters are split at the last space in the first 18 characters.
         ' "Download Manager Help" becomes "Download Manager" and "Help". This needs a space within
         ' those 18 characters.
@@ -563,7 +563,7 @@ startsuper:
             x = Helpname.LastIndexOf(" ")
             Helpname = Helpname.Remove(x, Helpname.Length - x)
             LessonNameText1.Text = Helpname
-            Helpname = tempstring
+            Helpname = FullHelpName
             LessonNameText2.Text = Helpname.Remove(0, x + 1)
             LessonNameText1.Visible = True
             LessonNameText2.Visible = True
