@@ -167,10 +167,10 @@ startsuper:
         Dim CommonFilePath As String = ""
         Dim RegKey As RegistryKey
         Dim DecCommonAppPath As String = ""
-        Dim DefaultString As String = ""
-        Dim NewString As String = ""
+        Dim InstallDrive As String = ""
+        Dim CommonAppDrive As String = ""
         Dim GetInstallPath As String = ""
-        Dim Removeother As Integer = 0
+        Dim PathLength As Integer = 0
 
 
         RegKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\\BRASARO Publishing\\" & CADSoftware & "\\Course Player\\" & CADSoftwareRelease, True)
@@ -182,23 +182,23 @@ startsuper:
         If Not RegKey Is Nothing Then
             DecCommonAppPath = CStr(RegKey.GetValue("CommonAppPath", "0000"))
             GetInstallPath = CStr(RegKey.GetValue("InstallLocation"))
-            Removeother = GetInstallPath.Length
+            PathLength = GetInstallPath.Length
             ' Only the first character of each path is kept, normally the drive letter:
             ' "D:\Programs" gives "D". A missing CommonAppPath reads as "0000", so "0" never
             ' matches a drive and the first run always takes the rebuild branch.
-            DefaultString = GetInstallPath.Remove(1, Removeother - 1) 'get only drive letter
+            InstallDrive = GetInstallPath.Remove(1, PathLength - 1) 'get only drive letter
             GetInstallPath = DecCommonAppPath
-            Removeother = GetInstallPath.Length
-            NewString = GetInstallPath.Remove(1, Removeother - 1)
+            PathLength = GetInstallPath.Length
+            CommonAppDrive = GetInstallPath.Remove(1, PathLength - 1)
             'Why would anybody want to change the install location ore path to a common application place?
 
-            If DefaultString <> NewString Then
+            If InstallDrive <> CommonAppDrive Then
                 'means the both are not the same, shared files drive and same drive.  So, we need to do something
                 DecCommonAppPath = My.Computer.FileSystem.SpecialDirectories.AllUsersApplicationData
                 GetInstallPath = DecCommonAppPath 'this is the full path
                 ' This swaps the drive of the all-users data folder for the install drive. With
                 ' install drive "D" and "C:\ProgramData" this stores "D:\ProgramData".
-                DecCommonAppPath = DefaultString & GetInstallPath.Remove(0, 1) 'this is the new drive with new path
+                DecCommonAppPath = InstallDrive & GetInstallPath.Remove(0, 1) 'this is the new drive with new path
                 RegKey.SetValue("CommonAppPath", DecCommonAppPath) 'this should NEVER change at this point
                 ' Files are only copied when the rebuilt folder differs from the all-users data
                 ' folder it came from.
