@@ -1673,12 +1673,9 @@ Partial Public Class Form1
 
         ' Playback is paused before seeking and stays paused afterwards.
         Player1.Ctlcontrols.pause()
-        'Current Movie Time
-        Dim CurrentMovieTime As Double = 0.0#
         ' The slider value is read on a 0 to 1002 scale. VB's "/" always gives a Double, so there
         ' is no integer truncation. Example: 501 with a total of 600 seconds seeks to 300 seconds.
-        CurrentMovieTime = (InstantMovieTimeSliderButton / 1002) * TotalMovieTime
-        Player1.Ctlcontrols.currentPosition = CurrentMovieTime
+        Player1.Ctlcontrols.currentPosition = (InstantMovieTimeSliderButton / 1002) * TotalMovieTime
         Player1.Refresh()
 
     End Sub

@@ -238,8 +238,7 @@ startsuper:
         ElseIf ProjectVolume > 100 Then
             ProjectVolume = 100
         End If
-        Dim StrVolume As String = CStr(ProjectVolume)
-        VolumeText.Text = "Vol: " & StrVolume & "%"
+        VolumeText.Text = "Vol: " & CStr(ProjectVolume) & "%"
         Return CInt(ProjectVolume)
     End Function
     Private Sub SetVolumeButton()
@@ -259,8 +258,7 @@ startsuper:
         ' rounded to 1.4 and shown as 140%.
         Dim NewSpeed As Double = ((((SpButLeft - 256) / 89) * 1.2) + 0.8)
         NewSpeed = Round(NewSpeed, 1)
-        Dim StrSpeed As String = CStr(NewSpeed * 100)
-        SpeedText.Text = "Speed: " & StrSpeed & "%"
+        SpeedText.Text = "Speed: " & CStr(NewSpeed * 100) & "%"
 
         ' The settings list holds volume, speed, left and top at indexes 0 to 3. Replacing in
         ' place keeps that order before the whole list is written to Settings.txt.
