@@ -242,10 +242,9 @@ startsuper:
         Return CInt(ProjectVolume)
     End Function
     Private Sub SetVolumeButton()
-        Dim TemporaryVolume As Integer = CInt(SettingsComboBox.Items.Item(0))
+        Dim SavedVolume As Integer = CInt(SettingsComboBox.Items.Item(0))
         ' This is the inverse of GetTheVolume: 50% puts the button 45 + 7 pixels right of the bar.
-        Dim TempVolume As Double = Round(TemporaryVolume * 90 / 100 + 7 + VolumeBarImage.Left)
-        VolumeButton.Left = CInt(TempVolume)
+        VolumeButton.Left = CInt(Round(SavedVolume * 90 / 100 + 7 + VolumeBarImage.Left))
     End Sub
     Private Sub SaveVolumenButton()
         Dim SaveVolume As Integer = Player1.settings.volume
