@@ -3,7 +3,7 @@ Imports System.IO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region "Timer Control"
+#Region "List Files"
 
     ''' <summary>
     ''' Marks a finished lesson bold in every progress page whose list holds its plain link row,
