@@ -167,10 +167,10 @@ startsuper:
         Dim CommonFilePath As String = ""
         Dim RegKey As RegistryKey
         Dim DecCommonAppPath As String = ""
-        Dim DefaultString As String = ""
-        Dim NewString As String = ""
+        Dim InstallDrive As String = ""
+        Dim CommonAppDrive As String = ""
         Dim GetInstallPath As String = ""
-        Dim Removeother As Integer = 0
+        Dim PathLength As Integer = 0
 
 
         RegKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\\BRASARO Publishing\\" & CADSoftware & "\\Course Player\\" & CADSoftwareRelease, True)
@@ -182,23 +182,23 @@ startsuper:
         If Not RegKey Is Nothing Then
             DecCommonAppPath = CStr(RegKey.GetValue("CommonAppPath", "0000"))
             GetInstallPath = CStr(RegKey.GetValue("InstallLocation"))
-            Removeother = GetInstallPath.Length
+            PathLength = GetInstallPath.Length
             ' Only the first character of each path is kept, normally the drive letter:
             ' "D:\Programs" gives "D". A missing CommonAppPath reads as "0000", so "0" never
             ' matches a drive and the first run always takes the rebuild branch.
-            DefaultString = GetInstallPath.Remove(1, Removeother - 1) 'get only drive letter
+            InstallDrive = GetInstallPath.Remove(1, PathLength - 1) 'get only drive letter
             GetInstallPath = DecCommonAppPath
-            Removeother = GetInstallPath.Length
-            NewString = GetInstallPath.Remove(1, Removeother - 1)
+            PathLength = GetInstallPath.Length
+            CommonAppDrive = GetInstallPath.Remove(1, PathLength - 1)
             'Why would anybody want to change the install location ore path to a common application place?
 
-            If DefaultString <> NewString Then
+            If InstallDrive <> CommonAppDrive Then
                 'means the both are not the same, shared files drive and same drive.  So, we need to do something
                 DecCommonAppPath = My.Computer.FileSystem.SpecialDirectories.AllUsersApplicationData
                 GetInstallPath = DecCommonAppPath 'this is the full path
                 ' This swaps the drive of the all-users data folder for the install drive. With
                 ' install drive "D" and "C:\ProgramData" this stores "D:\ProgramData".
-                DecCommonAppPath = DefaultString & GetInstallPath.Remove(0, 1) 'this is the new drive with new path
+                DecCommonAppPath = InstallDrive & GetInstallPath.Remove(0, 1) 'this is the new drive with new path
                 RegKey.SetValue("CommonAppPath", DecCommonAppPath) 'this should NEVER change at this point
                 ' Files are only copied when the rebuilt folder differs from the all-users data
                 ' folder it came from.
@@ -238,15 +238,13 @@ startsuper:
         ElseIf ProjectVolume > 100 Then
             ProjectVolume = 100
         End If
-        Dim StrVolume As String = CStr(ProjectVolume)
-        VolumeText.Text = "Vol: " & StrVolume & "%"
+        VolumeText.Text = "Vol: " & CStr(ProjectVolume) & "%"
         Return CInt(ProjectVolume)
     End Function
     Private Sub SetVolumeButton()
-        Dim TemporaryVolume As Integer = CInt(SettingsComboBox.Items.Item(0))
+        Dim SavedVolume As Integer = CInt(SettingsComboBox.Items.Item(0))
         ' This is the inverse of GetTheVolume: 50% puts the button 45 + 7 pixels right of the bar.
-        Dim TempVolume As Double = Round(TemporaryVolume * 90 / 100 + 7 + VolumeBarImage.Left)
-        VolumeButton.Left = CInt(TempVolume)
+        VolumeButton.Left = CInt(Round(SavedVolume * 90 / 100 + 7 + VolumeBarImage.Left))
     End Sub
     Private Sub SaveVolumenButton()
         Dim SaveVolume As Integer = Player1.settings.volume
@@ -259,8 +257,7 @@ startsuper:
         ' rounded to 1.4 and shown as 140%.
         Dim NewSpeed As Double = ((((SpButLeft - 256) / 89) * 1.2) + 0.8)
         NewSpeed = Round(NewSpeed, 1)
-        Dim StrSpeed As String = CStr(NewSpeed * 100)
-        SpeedText.Text = "Speed: " & StrSpeed & "%"
+        SpeedText.Text = "Speed: " & CStr(NewSpeed * 100) & "%"
 
         ' The settings list holds volume, speed, left and top at indexes 0 to 3. Replacing in
         ' place keeps that order before the whole list is written to Settings.txt.
@@ -471,9 +468,9 @@ startsuper:
             ' And evaluates both sides, so FileSizeOK also runs when the file is missing. A
             ' missing or short file plays NotFound.wmv if it exists.
             If File.Exists(CommonAppPath & "\Support\Data\" & EncText & ".ENCRYPTED") And FileSizeOK(EncText) Then
-                Dim UnZCFLFile As String = UnZipTheFile(EncText)
-                If File.Exists(UnZCFLFile) Then
-                    Player1.URL = UnZCFLFile
+                Dim MovieFile As String = UnZipTheFile(EncText)
+                If File.Exists(MovieFile) Then
+                    Player1.URL = MovieFile
                     Player1.stretchToFit = True
                 Else
 
@@ -500,12 +497,12 @@ startsuper:
         MasterComboBox.SelectedIndex = New_Index
         EncComboBox.SelectedIndex = New_Index
         Dim EncText As String = EncComboBox.Text
-        Dim UZCFLFile As String = UnZipTheFile(EncText)
+        Dim MovieFile As String = UnZipTheFile(EncText)
 
         ' If the unzipped file is missing, the player keeps its current clip and no message is
         ' shown.
-        If File.Exists(UZCFLFile) Then
-            Player1.URL = UZCFLFile
+        If File.Exists(MovieFile) Then
+            Player1.URL = MovieFile
             Player1.stretchToFit = True
         End If
 
@@ -554,7 +551,7 @@ startsuper:
         End If
 
         Dim x As Integer = 0
-        Dim tempstring As String = Helpname
+        Dim FullHelpName As String = Helpname
         ' Titles longer than 17 characters are split at the last space in the first 18 characters.
         ' "Download Manager Help" becomes "Download Manager" and "Help". This needs a space within
         ' those 18 characters.
@@ -563,7 +560,7 @@ startsuper:
             x = Helpname.LastIndexOf(" ")
             Helpname = Helpname.Remove(x, Helpname.Length - x)
             LessonNameText1.Text = Helpname
-            Helpname = tempstring
+            Helpname = FullHelpName
             LessonNameText2.Text = Helpname.Remove(0, x + 1)
             LessonNameText1.Visible = True
             LessonNameText2.Visible = True
