@@ -92,14 +92,14 @@ Partial Public Class Form1
     ''' live.
     ''' </summary>
     Private Sub Form1_Resize(sender As Object, e As EventArgs) Handles Me.Resize
-        AdjusteSizes()
+        AdjustSizes()
 
     End Sub
     ''' <summary>
     ''' The layout is designed for a 1032 x 622 area. A wider or taller form centres the panels and
     ''' stretches the screen area. Anything at or below that size gets the fixed design positions.
     ''' </summary>
-    Private Sub AdjusteSizes()
+    Private Sub AdjustSizes()
         Dim FormWidth As Integer = Me.Width
         Dim FormHeight As Integer = Me.Height
         Dim ControlPanelWidth As Integer = 1017
@@ -253,7 +253,7 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Moves the bar and both buttons up 2 px per tick. It stops at the resting top that
-    ''' AdjusteSizes uses, Height - 125.
+    ''' AdjustSizes uses, Height - 125.
     ''' </summary>
     Private Sub ControlShowTimer_Tick(sender As Object, e As EventArgs) Handles ControlShowTimer.Tick
         ' Handles sliding the Control Panel up to the bottom of the screen
