@@ -257,7 +257,6 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub ControlShowTimer_Tick(sender As Object, e As EventArgs) Handles ControlShowTimer.Tick
         ' Handles sliding the Control Panel up to the bottom of the screen
-        Dim Form_Width As Integer
         Dim Form_Height As Integer
         Dim ControlY As Integer
         Dim ButtonY As Integer

@@ -513,12 +513,10 @@ Partial Public Class Form1
 
     Private Sub UpdateHTMLFiles()
         Dim TheCount As Integer = MasterComboBox.Items.Count()
-        Dim TheEncString As String = ""
         While TheCount <> 0
             TheCount -= 1
             MasterComboBox.SelectedIndex = TheCount
-            TheEncString = MasterComboBox.Text
-            LLHTMLRemoveRed(TheEncString)
+            LLHTMLRemoveRed(MasterComboBox.Text)
         End While
 
         If (TheMasterIndex >= 0) And (TheMasterIndex < MasterComboBox.Items.Count) Then

@@ -127,7 +127,6 @@ Partial Public Class Form1
     Private Sub CopyCommonAppFiles()
 
         Dim BRASAROPublishingAppData As String = My.Computer.FileSystem.SpecialDirectories.AllUsersApplicationData
-        Dim CommonAddAppPath As String = CommonAppPath
 
         Dim DirectoryPartIndex As Integer = 0
         Dim AppDataPartialString As String = ""
@@ -145,7 +144,7 @@ Partial Public Class Form1
         Dim i As Integer = 0
 
         ' Nothing is copied when the app data path equals CommonAppPath exactly.
-        If BRASAROPublishingAppData <> CommonAddAppPath Then
+        If BRASAROPublishingAppData <> CommonAppPath Then
             ' The path must contain "BRASARO Publishing". Otherwise IndexOf returns -1 and the
             ' Remove below throws ArgumentOutOfRangeException.
             DirectoryPartIndex = BRASAROPublishingAppData.IndexOf("BRASARO Publishing")
