@@ -380,7 +380,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub WebBrowser1_DocumentCompleted(sender As Object, e As WebBrowserDocumentCompletedEventArgs) Handles WebBrowser1.DocumentCompleted
-        Dim TheTitle As String = WebBrowser1.Document.Title.ToString
+        Dim TheTitle As String = WebBrowser1.Document.Title
         WebBrowser1.ScrollBarsEnabled = False
         WebBrowser1.Width = 1017
         If TheTitle = "BRASARO Publishing Lesson List" Then
