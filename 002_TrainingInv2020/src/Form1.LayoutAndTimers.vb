@@ -147,7 +147,7 @@ Partial Public Class Form1
         Else
             ControlPanel.Left = 0
             HelpPanel.Left = 0
-            ScreenPanel.Width = 1017
+            ScreenPanel.Width = ScreenPanelWidth
             Player1.Width = ScreenPanel.Width
             RegistrationPanel.Left = 0
             WebPanel.Left = 0
@@ -223,7 +223,7 @@ Partial Public Class Form1
         Else
             ControlPanel.Top = 623
             HelpPanel.Top = 597
-            ScreenPanel.Height = 622
+            ScreenPanel.Height = ScreenPanelHeight
             Player1.Height = ScreenPanel.Height
             RegistrationPanel.Top = 0
             WebPanel.Top = 0
