@@ -133,12 +133,12 @@ Partial Public Class Form1
         Dim AppDataLengthNum As Integer = 0
 
         Dim IndexPlace As Integer = 0
-        Dim Data1 As String = ""
-        Dim HoldData1 As String = ""
+        Dim ThirdFolder As String = ""
+        Dim FirstFolder As String = ""
 
-        Dim Data2 As String = ""
-        Dim HoldData2 As String = ""
-        Dim Data3 As String = ""
+        Dim RestOfPath As String = ""
+        Dim FifthFolder As String = ""
+        Dim PathTail As String = ""
 
         Dim FinalData As String = ""
         Dim i As Integer = 0
@@ -151,89 +151,89 @@ Partial Public Class Form1
             AppDataLengthNum = BRASAROPublishingAppData.Length
             AppDataPartialString = BRASAROPublishingAppData.Remove(DirectoryPartIndex, AppDataLengthNum - DirectoryPartIndex)
 
-            Data2 = AppDataPartialString
+            RestOfPath = AppDataPartialString
 
-            ' HoldData1 takes the first folder below the drive, "ProgramData" in the example. A
+            ' FirstFolder takes the first folder below the drive, "ProgramData" in the example. A
             ' folder is only taken when a "\" follows it.
             If AppDataPartialString.Contains("\") = True Then
                 IndexPlace = AppDataPartialString.IndexOf("\")
-                Data3 = AppDataPartialString.Remove(0, IndexPlace + 1)
-                If Data3.Contains("\") = True Then
-                    AppDataLengthNum = Data3.Length
-                    IndexPlace = Data3.IndexOf("\")
-                    HoldData1 = Data3.Remove(IndexPlace, AppDataLengthNum - IndexPlace)
+                PathTail = AppDataPartialString.Remove(0, IndexPlace + 1)
+                If PathTail.Contains("\") = True Then
+                    AppDataLengthNum = PathTail.Length
+                    IndexPlace = PathTail.IndexOf("\")
+                    FirstFolder = PathTail.Remove(IndexPlace, AppDataLengthNum - IndexPlace)
                 End If
             End If
-            ' Each of these blocks strips two leading segments from Data2. In the example,
-            ' "C:\ProgramData\" becomes "" here, so Data1 and HoldData2 stay empty.
-            If Data2.Contains("\") = True Then
-                IndexPlace = Data2.IndexOf("\")
-                AppDataLengthNum = Data2.Length
-                AppDataPartialString = Data2.Remove(0, IndexPlace + 1)
+            ' Each of these blocks strips two leading segments from RestOfPath. In the example,
+            ' "C:\ProgramData\" becomes "" here, so ThirdFolder and FifthFolder stay empty.
+            If RestOfPath.Contains("\") = True Then
+                IndexPlace = RestOfPath.IndexOf("\")
+                AppDataLengthNum = RestOfPath.Length
+                AppDataPartialString = RestOfPath.Remove(0, IndexPlace + 1)
                 If AppDataPartialString.Contains("\") = True Then
                     IndexPlace = AppDataPartialString.IndexOf("\")
-                    Data2 = AppDataPartialString.Remove(0, IndexPlace + 1)
+                    RestOfPath = AppDataPartialString.Remove(0, IndexPlace + 1)
                 End If
             End If
 
-            AppDataPartialString = Data2
+            AppDataPartialString = RestOfPath
 
-            ' Data1 and HoldData2 take the third and fifth folders below the drive. Second and
+            ' These blocks take the third and fifth folders below the drive. Second and
             ' fourth folders are not carried over.
             If AppDataPartialString.Contains("\") = True Then
                 IndexPlace = AppDataPartialString.IndexOf("\")
-                Data3 = AppDataPartialString.Remove(0, IndexPlace + 1)
-                If Data3.Contains("\") = True Then
-                    AppDataLengthNum = Data3.Length
-                    IndexPlace = Data3.IndexOf("\")
-                    Data1 = Data3.Remove(IndexPlace, AppDataLengthNum - IndexPlace)
+                PathTail = AppDataPartialString.Remove(0, IndexPlace + 1)
+                If PathTail.Contains("\") = True Then
+                    AppDataLengthNum = PathTail.Length
+                    IndexPlace = PathTail.IndexOf("\")
+                    ThirdFolder = PathTail.Remove(IndexPlace, AppDataLengthNum - IndexPlace)
                 End If
             End If
-            If Data2.Contains("\") = True Then
-                IndexPlace = Data2.IndexOf("\")
-                AppDataLengthNum = Data2.Length
-                AppDataPartialString = Data2.Remove(0, IndexPlace + 1)
+            If RestOfPath.Contains("\") = True Then
+                IndexPlace = RestOfPath.IndexOf("\")
+                AppDataLengthNum = RestOfPath.Length
+                AppDataPartialString = RestOfPath.Remove(0, IndexPlace + 1)
                 If AppDataPartialString.Contains("\") = True Then
                     IndexPlace = AppDataPartialString.IndexOf("\")
-                    Data2 = AppDataPartialString.Remove(0, IndexPlace + 1)
+                    RestOfPath = AppDataPartialString.Remove(0, IndexPlace + 1)
                 End If
             End If
 
-            AppDataPartialString = Data2
+            AppDataPartialString = RestOfPath
 
             If AppDataPartialString.Contains("\") = True Then
                 IndexPlace = AppDataPartialString.IndexOf("\")
-                Data3 = AppDataPartialString.Remove(0, IndexPlace + 1)
-                If Data3.Contains("\") = True Then
-                    AppDataLengthNum = Data3.Length
-                    IndexPlace = Data3.IndexOf("\")
-                    HoldData2 = Data3.Remove(IndexPlace, AppDataLengthNum - IndexPlace)
+                PathTail = AppDataPartialString.Remove(0, IndexPlace + 1)
+                If PathTail.Contains("\") = True Then
+                    AppDataLengthNum = PathTail.Length
+                    IndexPlace = PathTail.IndexOf("\")
+                    FifthFolder = PathTail.Remove(IndexPlace, AppDataLengthNum - IndexPlace)
                 End If
             End If
-            If Data2.Contains("\") = True Then
-                IndexPlace = Data2.IndexOf("\")
-                AppDataLengthNum = Data2.Length
-                AppDataPartialString = Data2.Remove(0, IndexPlace + 1)
+            If RestOfPath.Contains("\") = True Then
+                IndexPlace = RestOfPath.IndexOf("\")
+                AppDataLengthNum = RestOfPath.Length
+                AppDataPartialString = RestOfPath.Remove(0, IndexPlace + 1)
                 If AppDataPartialString.Contains("\") = True Then
                     IndexPlace = AppDataPartialString.IndexOf("\")
-                    Data2 = AppDataPartialString.Remove(0, IndexPlace + 1)
+                    RestOfPath = AppDataPartialString.Remove(0, IndexPlace + 1)
                 End If
             End If
 
             ' InstallDriveLetter must hold just a letter, because ":\" is appended here. In the
             ' example the result is "D:\ProgramData".
-            FinalData = InstallDriveLetter + ":\" + HoldData1
+            FinalData = InstallDriveLetter + ":\" + FirstFolder
             If Directory.Exists(FinalData) = False Then
                 My.Computer.FileSystem.CreateDirectory(FinalData)
             End If
-            If Data1 <> "" Then
-                FinalData = FinalData + "\" + Data1
+            If ThirdFolder <> "" Then
+                FinalData = FinalData + "\" + ThirdFolder
                 If Directory.Exists(FinalData) = False Then
                     My.Computer.FileSystem.CreateDirectory(FinalData)
                 End If
             End If
-            If HoldData2 <> "" Then
-                FinalData = FinalData + "\" + HoldData2
+            If FifthFolder <> "" Then
+                FinalData = FinalData + "\" + FifthFolder
                 If Directory.Exists(FinalData) = False Then
                     My.Computer.FileSystem.CreateDirectory(FinalData)
                 End If
