@@ -8,8 +8,6 @@ Imports Xceed.FileSystem
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    'Required by the Windows Form Designer
-
     Private Sub WebBrowser2_DocumentCompleted(sender As Object, e As WebBrowserDocumentCompletedEventArgs) Handles WebBrowser2.DocumentCompleted
 
         ' The online check is done when the loaded page's title equals the stored key exactly.
