@@ -92,14 +92,14 @@ Partial Public Class Form1
     ''' live.
     ''' </summary>
     Private Sub Form1_Resize(sender As Object, e As EventArgs) Handles Me.Resize
-        AdjusteSizes()
+        AdjustSizes()
 
     End Sub
     ''' <summary>
     ''' The layout is designed for a 1032 x 622 area. A wider or taller form centres the panels and
     ''' stretches the screen area. Anything at or below that size gets the fixed design positions.
     ''' </summary>
-    Private Sub AdjusteSizes()
+    Private Sub AdjustSizes()
         Dim FormWidth As Integer = Me.Width
         Dim FormHeight As Integer = Me.Height
         Dim ControlPanelWidth As Integer = 1017
@@ -147,7 +147,7 @@ Partial Public Class Form1
         Else
             ControlPanel.Left = 0
             HelpPanel.Left = 0
-            ScreenPanel.Width = 1017
+            ScreenPanel.Width = ScreenPanelWidth
             Player1.Width = ScreenPanel.Width
             RegistrationPanel.Left = 0
             WebPanel.Left = 0
@@ -223,7 +223,7 @@ Partial Public Class Form1
         Else
             ControlPanel.Top = 623
             HelpPanel.Top = 597
-            ScreenPanel.Height = 622
+            ScreenPanel.Height = ScreenPanelHeight
             Player1.Height = ScreenPanel.Height
             RegistrationPanel.Top = 0
             WebPanel.Top = 0
@@ -253,11 +253,10 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Moves the bar and both buttons up 2 px per tick. It stops at the resting top that
-    ''' AdjusteSizes uses, Height - 125.
+    ''' AdjustSizes uses, Height - 125.
     ''' </summary>
     Private Sub ControlShowTimer_Tick(sender As Object, e As EventArgs) Handles ControlShowTimer.Tick
         ' Handles sliding the Control Panel up to the bottom of the screen
-        Dim Form_Width As Integer
         Dim Form_Height As Integer
         Dim ControlY As Integer
         Dim ButtonY As Integer
