@@ -246,7 +246,7 @@ startsuper:
         ' This is the inverse of GetTheVolume: 50% puts the button 45 + 7 pixels right of the bar.
         VolumeButton.Left = CInt(Round(SavedVolume * 90 / 100 + 7 + VolumeBarImage.Left))
     End Sub
-    Private Sub SaveVolumenButton()
+    Private Sub SaveVolumeButton()
         Dim SaveVolume As Integer = Player1.settings.volume
         SettingsComboBox.Items.RemoveAt(0)
         SettingsComboBox.Items.Insert(0, SaveVolume)

@@ -242,7 +242,7 @@ Partial Public Class Form1
     Private Sub VolumeButton_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles VolumeButton.MouseUp
         VolumeButtonMouseDown = False
         Player1.settings.volume = GetTheVolume(VolumeButton.Left)
-        SaveVolumenButton()
+        SaveVolumeButton()
     End Sub
 
     Private Sub VolumeBarImage_MouseEnter(sender As Object, e As EventArgs) Handles VolumeBarImage.MouseEnter
@@ -264,7 +264,7 @@ Partial Public Class Form1
             VolumeButton.Left = VolumeBarImage.Left + 7 + VolumeBarCursorX
         End If
         Player1.settings.volume = GetTheVolume(VolumeButton.Left)
-        SaveVolumenButton()
+        SaveVolumeButton()
     End Sub
 
     Private Sub MovieSliderButton_MouseEnter(sender As Object, e As EventArgs) Handles MovieSliderButton.MouseEnter
