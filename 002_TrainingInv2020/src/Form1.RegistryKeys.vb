@@ -89,7 +89,7 @@ Partial Public Class Form1
     ''' Returns only the drive letter, with no colon, taken from InstallLocation. Returns "" when
     ''' that value is missing or empty.
     ''' </summary>
-    Private Function GetBRASAROInstallDir() As String
+    Private Function GetBRASAROInstallDrive() As String
 
         Dim TheCourseInstallLocation As String = ""
         Dim InstallDriveLocation As String = ""

@@ -366,7 +366,7 @@ Partial Public Class Form1
         Me.Text = "Guided Tour by BRASARO Publishing"
         ScaleTheText()
         DeactivateControlPanel()
-        InstallDriveLetter = GetBRASAROInstallDir()
+        InstallDriveLetter = GetBRASAROInstallDrive()
         If CourseInstalled Then
             ' The shortcut handlers build their file paths from AppPath, so they rely on this
             ' assignment having run.
